@@ -278,7 +278,7 @@ Module Module1
 
     End Sub
   
-    Public Function convFunction1(txt As String, comma As Boolean, pos As Boolean) As String
+    Public Function convFunction1(txt As String, comma As Boolean, Optional pos As Boolean = False) As String
 
         txt = Replace(txt, vbCr, "")
         txt = Replace(txt, vbLf, "")

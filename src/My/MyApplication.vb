@@ -81,9 +81,9 @@ Partial Class MyApplication
 
     Public Function rootDrive() As String
 
-        Dim drive As System.IO.DriveInfo = New System.IO.DriveInfo("D")
+        Dim drive As System.IO.DriveInfo = Array.Find(System.IO.DriveInfo.GetDrives(), Function(d) d.Name = "D:\")
 
-        If drive.IsReady Then
+        If drive IsNot Nothing AndAlso drive.IsReady Then
             Return "D:\"
         Else
             ' For example, a startup path of "C:\Apps\X" gives "C:\". The result ends in a
