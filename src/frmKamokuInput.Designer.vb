@@ -91,7 +91,6 @@ Partial Class frmKamokuInput
         Me.DataGridView1.RowTemplate.Height = 21
         Me.DataGridView1.Size = New System.Drawing.Size(496, 472)
         Me.DataGridView1.TabIndex = 166
-        Me.DataGridView1.Visible = False
         '
         'Column1
         '
@@ -160,7 +159,6 @@ Partial Class frmKamokuInput
         Me.GroupBox1.TabIndex = 167
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "入力域"
-        Me.GroupBox1.Visible = False
         '
         'TextBox2
         '

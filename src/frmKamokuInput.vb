@@ -59,8 +59,6 @@ Public Class frmKamokuInput
 
     Private Sub frmABInput_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
 
-        ' The grid and input area start hidden in the designer and appear only after Load has
-        ' filled them.
         GroupBox1.Visible = True
         DataGridView1.Visible = True
 

@@ -98,7 +98,6 @@ Partial Class frmYosanInput
         Me.DataGridView1.RowTemplate.Height = 21
         Me.DataGridView1.Size = New System.Drawing.Size(492, 442)
         Me.DataGridView1.TabIndex = 172
-        Me.DataGridView1.Visible = False
         '
         'Column1
         '
@@ -178,7 +177,6 @@ Partial Class frmYosanInput
         Me.GroupBox1.TabIndex = 173
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "入力域"
-        Me.GroupBox1.Visible = False
         '
         'Label2
         '
