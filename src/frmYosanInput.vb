@@ -239,7 +239,7 @@ Public Class frmYosanInput
         If TextBox4.Text <> "" Then
             DataGridView1.Item(4, rowSave).Value = CInt(TextBox4.Text).ToString("#,#0")    '支出予算の書込
         End If
-        KensuDisplaySub(DataGridView1.RowCount)     'データ件数の表示
+        KensuDisplaySub(DataGridView1.RowCount - 1)     'データ件数の表示
         TotalDisplaySub()           '合計欄の計算表示
         '入力域の初期化
         InputAreaInitSub()
