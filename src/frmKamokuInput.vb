@@ -170,6 +170,7 @@ Public Class frmKamokuInput
                 For i = 0 To DataGridView1.RowCount - 1
                     If DataGridView1(0, i).Value = TextBox1.Text Then
                         DataGridView1.FirstDisplayedScrollingRowIndex = i
+                        DataGridView1.ClearSelection()
                         DataGridView1.Rows(i).Selected = True
                         Exit For
                     End If

@@ -60,6 +60,8 @@ Public Class ItemsTests
                               Add(f, "0202", "住居費", "支出", "利用しない")
                               Add(f, "0001", "雑費", "支出")
                               Assert.Equal({"0001", "0101", "0201", "0202"}, Column(f.DataGridView1, 0))
+                              Assert.Equal(0, f.DataGridView1.SelectedRows(0).Index)
+                              Assert.Equal(1, f.DataGridView1.SelectedRows.Count)
 
                               ClickRow(f.DataGridView1, 2)
                               Assert.True(f.TextBox1.ReadOnly)
