@@ -59,8 +59,6 @@ Public Class frmKamokuInput
 
     Private Sub frmABInput_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
 
-        ' The grid and input area start hidden in the designer and appear only after Load has
-        ' filled them.
         GroupBox1.Visible = True
         DataGridView1.Visible = True
 
@@ -172,6 +170,7 @@ Public Class frmKamokuInput
                 For i = 0 To DataGridView1.RowCount - 1
                     If DataGridView1(0, i).Value = TextBox1.Text Then
                         DataGridView1.FirstDisplayedScrollingRowIndex = i
+                        DataGridView1.ClearSelection()
                         DataGridView1.Rows(i).Selected = True
                         Exit For
                     End If
