@@ -66,7 +66,7 @@ Module RecordFileSystem
     End Sub
 
     Public Sub FileGet(Of T As Structure)(FileNumber As Integer, ByRef Value As T, Optional RecordNumber As Long = -1)
-        Dim boxed As Object = Value
+        Dim boxed As ValueType = Value
         For Each field As FieldInfo In RecordFields(GetType(T))
             Dim bytes(field.GetCustomAttribute(Of VBFixedStringAttribute)().Length - 1) As Byte
             ReadAt(FileNumber, bytes, RecordNumber)
