@@ -151,7 +151,6 @@ Partial Class frmSearch
         Me.GroupBox1.TabIndex = 83
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "日付範囲"
-        Me.GroupBox1.Visible = False
         '
         'ComboBox2
         '
@@ -239,7 +238,6 @@ Partial Class frmSearch
         Me.DataGridView1.RowTemplate.Height = 21
         Me.DataGridView1.Size = New System.Drawing.Size(996, 458)
         Me.DataGridView1.TabIndex = 79
-        Me.DataGridView1.Visible = False
         '
         'Column1
         '
@@ -356,7 +354,6 @@ Partial Class frmSearch
         Me.GroupBox2.TabIndex = 92
         Me.GroupBox2.TabStop = False
         Me.GroupBox2.Text = "検索テキスト"
-        Me.GroupBox2.Visible = False
         '
         'TextBox1
         '

@@ -99,7 +99,6 @@ Partial Class frmSummary
         Me.DataGridView1.RowTemplate.Height = 21
         Me.DataGridView1.Size = New System.Drawing.Size(900, 422)
         Me.DataGridView1.TabIndex = 18
-        Me.DataGridView1.Visible = False
         '
         'Column1
         '
