@@ -135,7 +135,10 @@ Public Class SummaryTests
                           Dim shown As New List(Of String())
                           Using d As New Dialogs()
                               Dim record As Action(Of frmPopup) = Sub(p)
-                                                                     Application.DoEvents()
+                                                                     Dim until As Date = Now.AddSeconds(5)
+                                                                     Do While p.Label1.Text = "検索中です" AndAlso Now < until
+                                                                         Application.DoEvents()
+                                                                     Loop
                                                                      shown.Add(Rows(p.DataGridView1, 7).Concat({p.Text, p.Label1.Text}).ToArray())
                                                                      p.CloseBtn.PerformClick()
                                                                  End Sub
