@@ -519,7 +519,7 @@ Public Class frmSimulation
                 csRowCut.Enabled = csRowCopy.Enabled
                 csRowPaste.Enabled = False
                 Dim cData As IDataObject = Clipboard.GetDataObject()                                    'クリップボード内のデータを読み込む
-                If cData.GetDataPresent(DataFormats.Text) Then
+                If cData IsNot Nothing AndAlso cData.GetDataPresent(DataFormats.Text) Then
                     ' Paste requires the six-character marker at the start of the clipboard text
                     ' and an empty summary in the target row, so a paste never overwrites an
                     ' entered row.
@@ -819,6 +819,8 @@ Public Class frmSimulation
             Next
             Call ZandakaCompSub()
         End If
+        ' A cell already in edit mode would keep its text from before the load and write it back.
+        DataGridView1.RefreshEdit()
         Me.DataGridView1.Visible = True
     End Sub
     Private Sub DataSaveSub()

@@ -1,0 +1,75 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Text
+
+''' <summary>Forecast sheets (frmSimulation), opened and driven through the program's own forms.</summary>
+Public Class SimulationTests
+
+    Private Shared ReadOnly SJ As Encoding = Encoding.GetEncoding("shift_jis")
+
+    Private Shared Sub Pump(Optional ms As Integer = 300)
+        Dim until As Date = Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While Now < until
+    End Sub
+
+    ''' <summary>Writes a sheet file as the screen does: summary, income, expense, mark 0/1, detail.</summary>
+    Private Shared Sub WriteSheet(name As String, ParamArray lines() As String)
+        Directory.CreateDirectory(ABSimulationFolder)
+        File.WriteAllLines(ABSimulationFolder & name & ".abd", lines, SJ)
+    End Sub
+
+    Private Shared Function Sheet(name As String) As String()
+        Return File.ReadAllLines(ABSimulationFolder & name & ".abd", SJ)
+    End Function
+
+    ''' <summary>Opens book 1 from the top window and the forecast screen from the main window.</summary>
+    Private Shared Function OpenScreen() As frmSimulation
+        Forms.frmTop.Show()
+        Forms.frmTop.KaikeiBtn1.PerformClick()
+        Pump()
+        Forms.frmMDIForm.ViewOpenSub(5)
+        Pump()
+        Return Forms.frmSimulation
+    End Function
+
+    Private Shared Sub Raise(target As Object, method As String, args As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+    End Sub
+
+    ''' <summary>Types text into a grid cell as the user does: the cell is entered, edited and left.</summary>
+    Private Shared Sub TypeCell(f As frmSimulation, col As Integer, row As Integer, text As String)
+        f.DataGridView1.CurrentCell = f.DataGridView1(col, row)
+        f.DataGridView1.BeginEdit(True)
+        f.DataGridView1.EditingControl.Text = text
+        f.DataGridView1.EndEdit()
+        Pump(50)
+    End Sub
+
+    Private Shared Function Cells(f As frmSimulation, row As Integer) As String
+        Return String.Join("|", Enumerable.Range(0, 6).Select(Function(c) CStr(f.DataGridView1(c, row).Value)))
+    End Function
+
+    <Fact>
+    Public Sub OpeningKeepsTheCurrentSheetAndItsRows()
+        RunOnUiThread(Sub()
+                          Using d As New Dialogs()
+                              NewBook()
+                              WriteSheet("House", "Salary" & vbTab & "300000" & vbTab & "" & vbTab & "0" & vbTab & "", "Rent" & vbTab & "" & vbTab & "350000" & vbTab & "1" & vbTab & "monthly")
+                              WriteSheet("Car")
+                              SaveSetting("PriveRex.NX", "Simulation", "CurItemName", "House")
+                              Dim f As frmSimulation = OpenScreen()
+                              Assert.Equal("House", f.TreeView1.SelectedNode.Text)
+                              Assert.Equal("Salary|300000||300,000||", Cells(f, 0))
+                              Assert.Equal("Rent||350000|-50,000|●|monthly", Cells(f, 1))
+                              Assert.Equal(Color.Red, f.DataGridView1(3, 1).Style.ForeColor)
+                              TypeCell(f, 5, 0, "base")
+                              Assert.Equal("Salary|300000||300,000||base", Cells(f, 0))
+                              Assert.Equal("Salary" & vbTab & "300000" & vbTab & "" & vbTab & "0" & vbTab & "base", Sheet("House")(0))
+                          End Using
+                      End Sub)
+    End Sub
+
+End Class
