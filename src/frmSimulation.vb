@@ -83,6 +83,7 @@ Public Class frmSimulation
         LoadSw = True
     End Sub
     Private Sub frmSimulation_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If rn Is Nothing Then Exit Sub      'already closed: Mono's Application.Exit raises FormClosing again on the emptied form
         ' The grid holds invalid rows. Closing now would save them, so closing is refused until
         ' they are corrected.
         If ErrFlag Then
@@ -567,6 +568,7 @@ Public Class frmSimulation
         Call ZandakaCompSub()
         Call DataSaveSub()                               'データの保存
         Call UndoDataSaveSub()                           'アンドゥー用処理後データ保存
+        DataGridView1.RefreshEdit()                      'a cell the right-click put in edit mode shows the new value
         DataGridView1.ClearSelection()
     End Sub
     Private Sub ClipboardCopySub()
@@ -592,6 +594,7 @@ Public Class frmSimulation
         Call ZandakaCompSub()
         Call DataSaveSub()                               'データの保存
         Call UndoDataSaveSub()                           'アンドゥー用処理後データ保存
+        DataGridView1.RefreshEdit()                      'a cell the right-click put in edit mode shows the new value
         DataGridView1.ClearSelection()
     End Sub
     Public Sub csRowInsert_Click(sender As Object, e As EventArgs) Handles csRowInsert.Click     'コンテクストメニューからの行挿入処理

@@ -48,6 +48,19 @@ Public Class SimulationTests
         Pump(50)
     End Sub
 
+    ''' <summary>Right-clicks a grid row, which opens the row menu.</summary>
+    Private Shared Sub RightClickRow(f As frmSimulation, row As Integer)
+        Dim r As Rectangle = f.DataGridView1.GetCellDisplayRectangle(0, row, False)
+        Raise(f.DataGridView1, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, r.X + 5, r.Y + 5, 0))
+        Pump(50)
+    End Sub
+
+    ''' <summary>Leaves the cell being edited, as a click elsewhere does.</summary>
+    Private Shared Sub LeaveCell(f As frmSimulation)
+        f.DataGridView1.EndEdit()
+        Pump(50)
+    End Sub
+
     Private Shared Function Cells(f As frmSimulation, row As Integer) As String
         Return String.Join("|", Enumerable.Range(0, 6).Select(Function(c) CStr(f.DataGridView1(c, row).Value)))
     End Function
@@ -68,6 +81,66 @@ Public Class SimulationTests
                               TypeCell(f, 5, 0, "base")
                               Assert.Equal("Salary|300000||300,000||base", Cells(f, 0))
                               Assert.Equal("Salary" & vbTab & "300000" & vbTab & "" & vbTab & "0" & vbTab & "base", Sheet("House")(0))
+                          End Using
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RowMenuCopiesPastesInsertsDeletesAndMarks()
+        RunOnUiThread(Sub()
+                          Using d As New Dialogs()
+                              NewBook()
+                              WriteSheet("House", "Salary" & vbTab & "300000" & vbTab & "" & vbTab & "0" & vbTab & "", "Rent" & vbTab & "" & vbTab & "350000" & vbTab & "0" & vbTab & "monthly")
+                              SaveSetting("PriveRex.NX", "Simulation", "CurItemName", "House")
+                              Dim f As frmSimulation = OpenScreen()
+                              RightClickRow(f, 1)
+                              f.csRowCopy.PerformClick()
+                              RightClickRow(f, 3)
+                              Assert.True(f.csRowPaste.Enabled)
+                              f.csRowPaste.PerformClick()
+                              LeaveCell(f)
+                              Assert.Equal("Rent||350000|-400,000||monthly", Cells(f, 3))
+                              RightClickRow(f, 1)
+                              f.csRowInsert.PerformClick()
+                              LeaveCell(f)
+                              Assert.Equal("|||||", Cells(f, 1))
+                              Assert.Equal("Rent||350000|-50,000||monthly", Cells(f, 2))
+                              RightClickRow(f, 0)
+                              f.csRowDelete.PerformClick()
+                              LeaveCell(f)
+                              Assert.Equal("|||||", Cells(f, 0))
+                              Assert.Equal("Rent||350000|-350,000||monthly", Cells(f, 1))
+                              Console.WriteLine(String.Join(vbLf, Sheet("House")))
+                          End Using
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CsvExportWritesTheRowsDownToTheLastSummaryAndTheExitAfterItKeepsTheSheets()
+        RunOnUiThread(Sub()
+                          Using d As New Dialogs()
+                              NewBook()
+                              WriteSheet("House", "Salary" & vbTab & "300000" & vbTab & "" & vbTab & "0" & vbTab & "", "" & vbTab & "" & vbTab & "" & vbTab & "0" & vbTab & "", "Rent" & vbTab & "" & vbTab & "350000" & vbTab & "1" & vbTab & "monthly")
+                              SaveSetting("PriveRex.NX", "Simulation", "CurItemName", "House")
+                              Dim f As frmSimulation = OpenScreen()
+                              Dim before As New HashSet(Of String)(Directory.GetFiles(Path.GetTempPath(), "*.csv"))
+                              d.Answer("No")
+                              f.CsvBtn.PerformClick()
+                              Assert.Empty(Directory.GetFiles(Path.GetTempPath(), "*.csv").Where(Function(p) Not before.Contains(p)))
+                              d.Answer("Yes")
+                              ' Debian's Mono cannot hand the file on; the file is written before that call.
+                              Assert.Throws(Of ComponentModel.Win32Exception)(Sub() f.CsvBtn.PerformClick())
+                              Dim csv As String = Directory.GetFiles(Path.GetTempPath(), "*.csv").Single(Function(p) Not before.Contains(p))
+                              Assert.Equal({"""収支科目"",""収入"",""支出"",""残高"",""確定"",""内訳""",
+                                            """Salary"",""300000"","""",""300000"","""",""""",
+                                            """"","""","""","""","""",""""",
+                                            """Rent"","""",""350000"",""-50000"",""●"",""monthly"""}, File.ReadAllLines(csv, SJ))
+                              ' Under Mono that failure ends the program through Application.Exit, which
+                              ' raises the screen's FormClosing a second time after it has closed.
+                              Application.Exit()
+                              Pump()
+                              Assert.Equal(3, Sheet("House").Length)
+                              Assert.Equal({"House"}, File.ReadAllLines(ABSiOrderFile, SJ))
                           End Using
                       End Sub)
     End Sub
