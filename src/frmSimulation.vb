@@ -448,7 +448,9 @@ Public Class frmSimulation
             TreeView1.Enabled = Not ErrFlag
             frmMDIForm.MenuStrip1.Enabled = Not ErrFlag
             frmMDIForm.ToolStrip1.Enabled = Not ErrFlag
-            If Not ErrFlag Then
+            ' Mono also ends edits on a right-click and, with no sheet loaded yet, while the screen
+            ' is being shown; those are no change to save or undo.
+            If Not ErrFlag AndAlso Not ContextMenuStrip1.Visible AndAlso CurItemName <> "" Then
                 ' The sheet file still holds the state before this edit, because every change is
                 ' saved at once. It is copied as "pre" first, then saved, then copied as "res".
                 ' Changing this order breaks undo.

@@ -145,4 +145,44 @@ Public Class SimulationTests
                       End Sub)
     End Sub
 
+    <Fact>
+    Public Sub UndoAndRedoStepThroughChangesAndASheetSwitchResetsThem()
+        RunOnUiThread(Sub()
+                          Using d As New Dialogs()
+                              NewBook()
+                              WriteSheet("House", "Salary" & vbTab & "300000" & vbTab & "" & vbTab & "0" & vbTab & "", "Rent" & vbTab & "" & vbTab & "350000" & vbTab & "0" & vbTab & "")
+                              WriteSheet("Car", "Tax" & vbTab & "" & vbTab & "40000" & vbTab & "0" & vbTab & "")
+                              SaveSetting("PriveRex.NX", "Simulation", "CurItemName", "House")
+                              Dim f As frmSimulation = OpenScreen()
+                              RightClickRow(f, 1)
+                              f.csKakutei.PerformClick()
+                              TypeCell(f, 1, 1, "5000")
+                              RightClickRow(f, 0)
+                              f.csRowCut.PerformClick()
+                              Assert.Equal(vbTab & vbTab & vbTab & "0" & vbTab, Sheet("House")(0))
+                              RightClickRow(f, 3)
+                              f.csUndo.PerformClick()
+                              Assert.Equal("Salary|300000||300,000||", Cells(f, 0))
+                              Assert.Equal("Rent|5000|350000|-45,000|●|", Cells(f, 1))
+                              Do
+                                  RightClickRow(f, 3)
+                                  If Not f.csUndo.Enabled Then Exit Do
+                                  f.csUndo.PerformClick()
+                              Loop
+                              Assert.Equal("Rent||350000|-50,000||", Cells(f, 1))
+                              Do While f.csRedo.Enabled
+                                  f.csRedo.PerformClick()
+                                  RightClickRow(f, 3)
+                              Loop
+                              Assert.Equal("|||||", Cells(f, 0))
+                              Assert.Equal("Rent|5000|350000|-345,000|●|", Cells(f, 1))
+                              Raise(f.TreeView1, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(f.TreeView1.Nodes(0).Nodes("Car"), MouseButtons.Left, 1, 0, 0))
+                              Assert.Equal("Tax||40000|-40,000||", Cells(f, 0))
+                              RightClickRow(f, 0)
+                              Assert.False(f.csUndo.Enabled)
+                              Assert.False(f.csRedo.Enabled)
+                          End Using
+                      End Sub)
+    End Sub
+
 End Class
