@@ -913,7 +913,7 @@ Public Class frmSimulation
             xlAppl.Range(xlAppl.Cells(1, 1), xlAppl.Cells(999, 6)).Font.Name = "メイリオ"   'フォント
             xlAppl.Range(xlAppl.Cells(1, 1), xlAppl.Cells(999, 6)).Font.Size = 9            'フォントサイズ
             'フィールド名
-            For i As Integer = 0 To 4
+            For i As Integer = 0 To 5
                 xlAppl.Cells(1, i + 1).value = DataGridView1.Columns(i).HeaderText
             Next i
             xlAppl.Range(xlAppl.Cells(1, 1), xlAppl.Cells(1, 6)).Interior.Color = System.Drawing.ColorTranslator.ToOle(BaseMiddleColor2)

@@ -185,4 +185,27 @@ Public Class SimulationTests
                       End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ExcelExportSavesTheHeaderAndEachRowAsShown()
+        RunOnUiThread(Sub()
+                          Using d As New Dialogs()
+                              NewBook()
+                              WriteSheet("House", "Salary" & vbTab & "300000" & vbTab & "" & vbTab & "0" & vbTab & "", "Rent" & vbTab & "" & vbTab & "1350000" & vbTab & "1" & vbTab & "monthly")
+                              SaveSetting("PriveRex.NX", "Simulation", "CurItemName", "House")
+                              Dim f As frmSimulation = OpenScreen()
+                              Dim xls As String = Path.GetTempPath() & "徒然AccountBook.NX.xls"
+                              File.Delete(xls)
+                              d.Answer("No")
+                              f.ExcelBtn.PerformClick()
+                              Assert.False(File.Exists(xls))
+                              d.Answer("Yes", "OK")
+                              f.ExcelBtn.PerformClick()
+                              Assert.Equal("終了しました", d.Messages.Last())
+                              Assert.Equal({"摘要" & vbTab & "収入" & vbTab & "支出" & vbTab & "残高" & vbTab & "確定" & vbTab & "内訳",
+                                            "Salary" & vbTab & "300,000" & vbTab & "" & vbTab & "300,000" & vbTab & "" & vbTab & "",
+                                            "Rent" & vbTab & "" & vbTab & "1,350,000" & vbTab & "-1,050,000" & vbTab & "●" & vbTab & "monthly"}, File.ReadAllLines(xls))
+                          End Using
+                      End Sub)
+    End Sub
+
 End Class
