@@ -83,6 +83,7 @@ Public Class frmSimulation
         LoadSw = True
     End Sub
     Private Sub frmSimulation_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If rn Is Nothing Then Exit Sub      'already closed: Mono's Application.Exit raises FormClosing again on the emptied form
         ' The grid holds invalid rows. Closing now would save them, so closing is refused until
         ' they are corrected.
         If ErrFlag Then
@@ -447,7 +448,9 @@ Public Class frmSimulation
             TreeView1.Enabled = Not ErrFlag
             frmMDIForm.MenuStrip1.Enabled = Not ErrFlag
             frmMDIForm.ToolStrip1.Enabled = Not ErrFlag
-            If Not ErrFlag Then
+            ' Mono also ends edits on a right-click and, with no sheet loaded yet, while the screen
+            ' is being shown; those are no change to save or undo.
+            If Not ErrFlag AndAlso Not ContextMenuStrip1.Visible AndAlso CurItemName <> "" Then
                 ' The sheet file still holds the state before this edit, because every change is
                 ' saved at once. It is copied as "pre" first, then saved, then copied as "res".
                 ' Changing this order breaks undo.
@@ -519,7 +522,7 @@ Public Class frmSimulation
                 csRowCut.Enabled = csRowCopy.Enabled
                 csRowPaste.Enabled = False
                 Dim cData As IDataObject = Clipboard.GetDataObject()                                    'クリップボード内のデータを読み込む
-                If cData.GetDataPresent(DataFormats.Text) Then
+                If cData IsNot Nothing AndAlso cData.GetDataPresent(DataFormats.Text) Then
                     ' Paste requires the six-character marker at the start of the clipboard text
                     ' and an empty summary in the target row, so a paste never overwrites an
                     ' entered row.
@@ -567,6 +570,7 @@ Public Class frmSimulation
         Call ZandakaCompSub()
         Call DataSaveSub()                               'データの保存
         Call UndoDataSaveSub()                           'アンドゥー用処理後データ保存
+        DataGridView1.RefreshEdit()                      'a cell the right-click put in edit mode shows the new value
         DataGridView1.ClearSelection()
     End Sub
     Private Sub ClipboardCopySub()
@@ -592,6 +596,7 @@ Public Class frmSimulation
         Call ZandakaCompSub()
         Call DataSaveSub()                               'データの保存
         Call UndoDataSaveSub()                           'アンドゥー用処理後データ保存
+        DataGridView1.RefreshEdit()                      'a cell the right-click put in edit mode shows the new value
         DataGridView1.ClearSelection()
     End Sub
     Public Sub csRowInsert_Click(sender As Object, e As EventArgs) Handles csRowInsert.Click     'コンテクストメニューからの行挿入処理
@@ -819,6 +824,8 @@ Public Class frmSimulation
             Next
             Call ZandakaCompSub()
         End If
+        ' A cell already in edit mode would keep its text from before the load and write it back.
+        DataGridView1.RefreshEdit()
         Me.DataGridView1.Visible = True
     End Sub
     Private Sub DataSaveSub()
@@ -906,7 +913,7 @@ Public Class frmSimulation
             xlAppl.Range(xlAppl.Cells(1, 1), xlAppl.Cells(999, 6)).Font.Name = "メイリオ"   'フォント
             xlAppl.Range(xlAppl.Cells(1, 1), xlAppl.Cells(999, 6)).Font.Size = 9            'フォントサイズ
             'フィールド名
-            For i As Integer = 0 To 4
+            For i As Integer = 0 To 5
                 xlAppl.Cells(1, i + 1).value = DataGridView1.Columns(i).HeaderText
             Next i
             xlAppl.Range(xlAppl.Cells(1, 1), xlAppl.Cells(1, 6)).Interior.Color = System.Drawing.ColorTranslator.ToOle(BaseMiddleColor2)
