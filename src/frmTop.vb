@@ -172,6 +172,7 @@ Public Class frmTop
     Private Sub BackupBtn_Click(sender As Object, e As EventArgs) Handles BackupBtn.Click
 
         frmBackup.ShowDialog()
+        frmBackup.Dispose()
 
 
     End Sub

@@ -64,6 +64,7 @@ Partial Class MyApplication
         If loginFlag = True Then
 
             frmLogin.ShowDialog()
+            frmLogin.Dispose()
 
         End If
 
