@@ -1,0 +1,88 @@
+Imports System.IO
+
+''' <summary>The backup dialog of the top window.</summary>
+Public Class BackupTests
+
+    ''' <summary>Writes an item and one entry of it in the open book.</summary>
+    Private Shared Sub WriteEntry(summary As String)
+        File.WriteAllText(ABKamokuPath, "1001" & vbTab & "給与" & vbTab & "1" & vbTab & "0" & vbCrLf, Text.Encoding.GetEncoding("shift_jis"))
+        KamokuToTableSub()
+        Forms.frmABInput.ComboBox1.Text = summary
+        Forms.frmABInput.ComboBox2.Text = "給与"
+        Forms.frmABInput.TextBox1.Text = "1000"
+        ABWriteSub()
+    End Sub
+
+    ''' <summary>Every file under the folder, by relative path, with its bytes.</summary>
+    Private Shared Function Tree(folder As String) As String()
+        Return Directory.GetFiles(folder, "*", SearchOption.AllDirectories).OrderBy(Function(f) f).Select(Function(f) f.Substring(folder.Length) & ":" & Convert.ToBase64String(File.ReadAllBytes(f))).ToArray()
+    End Function
+
+    ''' <summary>Picks the folder in the next folder dialog (Mono's CommonDialog form), from a timer of its own.</summary>
+    Private Shared Function ChooseFolder(folder As String) As Timer
+        Dim t As New Timer With {.Interval = 50, .Enabled = True}
+        AddHandler t.Tick, Sub()
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                If f.Visible AndAlso f.GetType().Name = "DialogForm" Then
+                    t.Stop()
+                    Dim owner As Object = f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+                    DirectCast(owner, FolderBrowserDialog).SelectedPath = folder
+                    f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                End If
+            Next
+        End Sub
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub BackupCopiesEveryBookAndReplacesAnOlderCopy()
+        RunOnUiThread(Sub()
+            Dim root As String = NewBook().TrimEnd("\"c)
+            WriteEntry("book1")
+            ABSubFolder = "Data1\"
+            fPathCreateSub()
+            WriteEntry("book2")
+            Directory.CreateDirectory(ABSimulationFolder)
+            File.WriteAllText(ABSiOrderFile, "sheet1")
+            Dim before() As String = Tree(root)
+            Dim dest As String = NewFolder()
+            Dim copy As String = Path.Combine(dest, Path.GetFileName(root))
+            Dim shown As String = Nothing, refused As Boolean, first() As String = Nothing
+            Dim messages As New List(Of String)
+            Using d As New Dialogs()
+                d.Handle(Of frmBackup)(Sub(f)
+                                           ' Boxes shown while this runs need a second Dialogs (a timer does not tick inside its own tick).
+                                           Using inner As New Dialogs()
+                                               shown = f.TextBox1.Text & " " & f.Label2.Text
+                                               f.backupBtn.PerformClick()
+                                               refused = Not Directory.Exists(copy)
+                                               Using ChooseFolder(dest)
+                                                   f.refBtn.PerformClick()
+                                               End Using
+                                               inner.Answer("Yes", "OK")
+                                               f.backupBtn.PerformClick()
+                                               first = Tree(copy)
+                                               File.WriteAllText(Path.Combine(copy, "old.txt"), "old")
+                                               File.AppendAllText(ABSiOrderFile, "sheet2")
+                                               inner.Answer("Yes", "OK")
+                                               f.backupBtn.PerformClick()
+                                               messages.AddRange(inner.Messages)
+                                           End Using
+                                           f.CloseBtn.PerformClick()
+                                       End Sub)
+                Forms.frmTop.Show()
+                Forms.frmTop.BackupBtn.PerformClick()
+                Assert.Equal(0, d.Pending)
+            End Using
+            Assert.Equal(root & "\ フォルダ数：2　ファイル数：5　合計サイズ：1,178 バイト", shown)
+            Assert.True(refused)
+            Assert.Equal("バックアップ先のフォルダを指定して下さい。", messages(0))
+            Assert.Equal(5, messages.Count)
+            Assert.StartsWith("バックアップが終了しました。", messages(4))
+            Assert.Equal(5, first.Length)
+            Assert.Equal(before, first)
+            Assert.Equal(Tree(root), Tree(copy))
+        End Sub)
+    End Sub
+
+End Class
