@@ -5,7 +5,7 @@ Public Class BackupTests
 
     ''' <summary>Writes an item and one entry of it in the open book.</summary>
     Private Shared Sub WriteEntry(summary As String)
-        File.WriteAllText(ABKamokuPath, "1001" & vbTab & "給与" & vbTab & "1" & vbTab & "0" & vbCrLf, Text.Encoding.GetEncoding("shift_jis"))
+        File.WriteAllText(ABKamokuPath, "1001" & vbTab & "給与" & vbTab & "1" & vbTab & "0" & vbCrLf, ShiftJis)
         KamokuToTableSub()
         Forms.frmABInput.ComboBox1.Text = summary
         Forms.frmABInput.ComboBox2.Text = "給与"
@@ -16,22 +16,6 @@ Public Class BackupTests
     ''' <summary>Every file under the folder, by relative path, with its bytes.</summary>
     Private Shared Function Tree(folder As String) As String()
         Return Directory.GetFiles(folder, "*", SearchOption.AllDirectories).OrderBy(Function(f) f).Select(Function(f) f.Substring(folder.Length) & ":" & Convert.ToBase64String(File.ReadAllBytes(f))).ToArray()
-    End Function
-
-    ''' <summary>Picks the folder in the next folder dialog (Mono's CommonDialog form), from a timer of its own.</summary>
-    Private Shared Function ChooseFolder(folder As String) As Timer
-        Dim t As New Timer With {.Interval = 50, .Enabled = True}
-        AddHandler t.Tick, Sub()
-            For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                If f.Visible AndAlso f.GetType().Name = "DialogForm" Then
-                    t.Stop()
-                    Dim owner As Object = f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
-                    DirectCast(owner, FolderBrowserDialog).SelectedPath = folder
-                    f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                End If
-            Next
-        End Sub
-        Return t
     End Function
 
     <Fact>
@@ -56,7 +40,7 @@ Public Class BackupTests
                                                shown = f.TextBox1.Text & " " & f.Label2.Text
                                                f.backupBtn.PerformClick()
                                                refused = Not Directory.Exists(copy)
-                                               Using ChooseFolder(dest)
+                                               Using OnCommonDialog(Sub(c) DirectCast(c, FolderBrowserDialog).SelectedPath = dest)
                                                    f.refBtn.PerformClick()
                                                End Using
                                                inner.Answer("Yes", "OK")

@@ -91,8 +91,4 @@ Public Class BudgetTests
                       End Sub)
     End Sub
 
-    Private Shared Sub Pump()
-        ItemsTests.Pump()
-    End Sub
-
 End Class

@@ -26,27 +26,6 @@ Public Class ConfigurationTests
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
-    ''' <summary>
-    ''' Answers the next colour or folder dialog (under Mono a CommonDialog's form) with the
-    ''' action given its dialog, then presses its OK button.
-    ''' </summary>
-    Private Shared Function OnCommonDialog(answer As Action(Of CommonDialog)) As Timer
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If f.Visible AndAlso f.GetType().Name = "DialogForm" Then
-                                       t.Stop()
-                                       Dim owner = DirectCast(f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), CommonDialog)
-                                       answer(owner)
-                                       Dim ok = owner.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).First(Function(x) x.Name.ToLower() = "okbutton")
-                                       DirectCast(ok.GetValue(owner), Button).PerformClick()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Return t
-    End Function
-
     Private Shared Function Setting(name As String) As String
         Return GetSetting("PriveRex.NX", "Startup", name, Nothing)
     End Function

@@ -5,14 +5,13 @@ Imports System.Text
 ''' <summary>The entry screen (frmABInput with MdIO and MdAutoComplete), opened as the program opens it.</summary>
 Public Class EntryTests
 
-    Friend Shared ReadOnly Sjis As Encoding = Encoding.GetEncoding("shift_jis")
     Private Shared ReadOnly Y As Integer = Today.Year
 
     ''' <summary>Registers items as frmKamokuInput writes them, then opens book 1 on the entry screen.</summary>
     Friend Shared Function OpenEntry(Optional newBookFirst As Boolean = True) As frmABInput
         If newBookFirst Then NewBook()
         File.WriteAllText(ABKamokuPath, "0101" & vbTab & "給料" & vbTab & "1" & vbTab & "0" & vbCrLf &
-                                        "0201" & vbTab & "食費" & vbTab & "2" & vbTab & "0" & vbCrLf, Sjis)
+                                        "0201" & vbTab & "食費" & vbTab & "2" & vbTab & "0" & vbCrLf, ShiftJis)
         Forms.frmTop.Show()
         Forms.frmTop.KaikeiBtn1.PerformClick()
         Application.DoEvents()
@@ -44,10 +43,6 @@ Public Class EntryTests
     Friend Shared Sub ClickRow(f As frmABInput, row As Integer)
         f.DataGridView1.CurrentCell = f.DataGridView1(1, row)
         Raise(f.DataGridView1, "OnCellClick", New DataGridViewCellEventArgs(1, row))
-    End Sub
-
-    Private Shared Sub Raise(target As Object, method As String, args As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
     End Sub
 
     ''' <summary>The grid rows as shown, cells joined with "|".</summary>
@@ -85,7 +80,7 @@ Public Class EntryTests
 
                               Add(f, New Date(Y, 3, 1), "昼食代", "食費", "", "1,850", "山田", "丸和", "おにぎり")
                               Assert.Equal({Y & "/03/01|昼食代|食費||1,850|-1,850|山田|丸和|おにぎり"}, Rows(f))
-                              Dim rec As String = Sjis.GetString(Records().Single())
+                              Dim rec As String = ShiftJis.GetString(Records().Single())
                               Assert.Equal("0" & Y & "/03/01昼食代", rec.Substring(0, 14))
                               Assert.Contains("0201山田", rec)
                               Assert.Contains("0000000000001850丸和", rec)
@@ -120,7 +115,7 @@ Public Class EntryTests
                           Assert.Equal(3, after.Length)
                           Assert.Equal(before(0), after(0))
                           Assert.Equal(before(2), after(2))
-                          Assert.StartsWith("0" & Y & "/02/05昼食代（社食）", Sjis.GetString(after(1)))
+                          Assert.StartsWith("0" & Y & "/02/05昼食代（社食）", ShiftJis.GetString(after(1)))
                           Assert.Equal(Y & "/02/05|昼食代（社食）|食費||650|299,350||", Rows(Reopen())(1).Substring(0, 36))
                       End Sub)
     End Sub
@@ -145,7 +140,7 @@ Public Class EntryTests
                               Dim recs = Records()
                               Assert.Equal(3, recs.Length)
                               Assert.Equal({CByte(AscW("0")), CByte(AscW("1")), CByte(AscW("0"))}, recs.Select(Function(r) r(0)))
-                              Assert.StartsWith("1" & Y & "/02/05昼食代", Sjis.GetString(recs(1)))
+                              Assert.StartsWith("1" & Y & "/02/05昼食代", ShiftJis.GetString(recs(1)))
                               Assert.Equal({"給与", "夕食代"}, Rows(Reopen()).Select(Function(r) r.Split("|"c)(1)))
                           End Using
                       End Sub)
@@ -211,7 +206,7 @@ Public Class EntryTests
         RunOnUiThread(Sub()
                           NewBook()
                           File.WriteAllText(ABInputAcDataFile, "1" & vbTab & "古い摘要" & vbTab & Today.AddYears(-2).ToString("yyyy/MM/dd") & vbCrLf &
-                                                               "2" & vbTab & "山田" & vbTab & Today.AddDays(-3).ToString("yyyy/MM/dd") & vbCrLf, Sjis)
+                                                               "2" & vbTab & "山田" & vbTab & Today.AddDays(-3).ToString("yyyy/MM/dd") & vbCrLf, ShiftJis)
                           Dim f = OpenEntry(False)
                           Add(f, New Date(Y, 3, 1), "昼食代", "食費", "", "850", "鈴木", "丸和", "おにぎり")
                           For Each box In {f.ComboBox1, f.ComboBox3, f.ComboBox4, f.ComboBox5}
@@ -222,7 +217,7 @@ Public Class EntryTests
                           Assert.Equal({"", "丸和"}, f.ComboBox4.Items.Cast(Of String))
                           Assert.Equal({"", "おにぎり"}, f.ComboBox5.Items.Cast(Of String))
                           f.Close()
-                          Dim saved = File.ReadAllLines(ABInputAcDataFile, Sjis)
+                          Dim saved = File.ReadAllLines(ABInputAcDataFile, ShiftJis)
                           Dim t As String = Today.ToString("yyyy/MM/dd")
                           Assert.Equal({"1" & vbTab & "昼食代" & vbTab & t, "2" & vbTab & "山田" & vbTab & Today.AddDays(-3).ToString("yyyy/MM/dd"),
                                         "2" & vbTab & "鈴木" & vbTab & t, "3" & vbTab & "丸和" & vbTab & t, "4" & vbTab & "おにぎり" & vbTab & t},
@@ -249,7 +244,7 @@ Public Class EntryTests
                               Assert.Equal({"""日付"",""摘要"",""科目"",""収入"",""支出"",""残高"",""担当者"",""購入先"",""内訳""",
                                             """" & Y & "/01/05"",""給与"",""給料"",""300000"","""",""300000"","""","""",""""",
                                             """" & Y & "/02/05"",""昼食'代"",""食費"","""",""1850"",""298150"",""山田"",""丸和"",""おにぎり"""},
-                                           File.ReadAllLines(written, Sjis))
+                                           File.ReadAllLines(written, ShiftJis))
                               File.Delete(written)
                           End Using
                       End Sub)
@@ -290,8 +285,8 @@ Public Class EntryTests
                               Assert.False(f.ContextMenuStrip1.Visible)
 
                               Directory.CreateDirectory(ABSimulationFolder)
-                              File.WriteAllText(ABSiOrderFile, "生活費" & vbCrLf & "旅行" & vbCrLf, Sjis)
-                              File.WriteAllText(ABSimulationFolder & "生活費.abd", "家賃" & vbTab & vbTab & "80000" & vbTab & "0" & vbTab & vbCrLf, Sjis)
+                              File.WriteAllText(ABSiOrderFile, "生活費" & vbCrLf & "旅行" & vbCrLf, ShiftJis)
+                              File.WriteAllText(ABSimulationFolder & "生活費.abd", "家賃" & vbTab & vbTab & "80000" & vbTab & "0" & vbTab & vbCrLf, ShiftJis)
                               rightClick()
                               Assert.True(f.ContextMenuStrip1.Visible)
                               Assert.Equal({"生活費 に追加する", "旅行 に追加する"}, f.ContextMenuStrip1.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text))
@@ -301,7 +296,7 @@ Public Class EntryTests
                               Application.DoEvents()
                               Assert.Equal("生活費に追加しました", d.Messages.Last())
                               Assert.Equal({"家賃" & vbTab & vbTab & "80000" & vbTab & "0" & vbTab, "昼食代" & vbTab & vbTab & "1,850" & vbTab & "1" & vbTab & "おにぎり"},
-                                           File.ReadAllLines(ABSimulationFolder & "生活費.abd", Sjis))
+                                           File.ReadAllLines(ABSimulationFolder & "生活費.abd", ShiftJis))
                           End Using
                       End Sub)
     End Sub

@@ -5,7 +5,6 @@ Imports System.Text
 ''' <summary>The account item screen (frmKamokuInput) as the main window opens it.</summary>
 Public Class ItemsTests
 
-    Friend Shared ReadOnly SJis As Encoding = Encoding.GetEncoding("shift_jis")
 
     ''' <summary>Opens book 1 from the top window, then the screen numbered view in the main window.</summary>
     Friend Shared Sub OpenScreen(view As Integer)
@@ -14,13 +13,6 @@ Public Class ItemsTests
         Pump()
         Forms.frmMDIForm.ViewOpenSub(view)
         Pump()
-    End Sub
-
-    Friend Shared Sub Pump()
-        For i = 1 To 10
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Next
     End Sub
 
     ''' <summary>A click on a grid row, as the mouse gives it.</summary>
@@ -33,7 +25,7 @@ Public Class ItemsTests
     End Function
 
     Friend Shared Sub WriteLines(path As String, ParamArray lines() As String)
-        File.WriteAllLines(path, lines, SJis)
+        File.WriteAllLines(path, lines, ShiftJis)
     End Sub
 
     Private Shared Sub Add(f As frmKamokuInput, code As String, name As String, type As String, Optional unused As String = "")
@@ -80,7 +72,7 @@ Public Class ItemsTests
                               Dim expected = "0001" & vbTab & "雑費" & vbTab & "2" & vbTab & "0" & Environment.NewLine &
                                              "0101" & vbTab & "給料" & vbTab & "1" & vbTab & "0" & Environment.NewLine &
                                              "0201" & vbTab & "食料費" & vbTab & "2" & vbTab & "0" & Environment.NewLine
-                              Assert.Equal(SJis.GetBytes(expected), File.ReadAllBytes(ABKamokuPath))
+                              Assert.Equal(ShiftJis.GetBytes(expected), File.ReadAllBytes(ABKamokuPath))
 
                               ' Opened again, the items list income first, then by code.
                               Forms.frmMDIForm.ViewOpenSub(1)

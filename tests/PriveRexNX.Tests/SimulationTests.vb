@@ -5,24 +5,15 @@ Imports System.Text
 ''' <summary>Forecast sheets (frmSimulation), opened and driven through the program's own forms.</summary>
 Public Class SimulationTests
 
-    Private Shared ReadOnly SJ As Encoding = Encoding.GetEncoding("shift_jis")
-
-    Private Shared Sub Pump(Optional ms As Integer = 300)
-        Dim until As Date = Now.AddMilliseconds(ms)
-        Do
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop While Now < until
-    End Sub
 
     ''' <summary>Writes a sheet file as the screen does: summary, income, expense, mark 0/1, detail.</summary>
     Private Shared Sub WriteSheet(name As String, ParamArray lines() As String)
         Directory.CreateDirectory(ABSimulationFolder)
-        File.WriteAllLines(ABSimulationFolder & name & ".abd", lines, SJ)
+        File.WriteAllLines(ABSimulationFolder & name & ".abd", lines, ShiftJis)
     End Sub
 
     Private Shared Function Sheet(name As String) As String()
-        Return File.ReadAllLines(ABSimulationFolder & name & ".abd", SJ)
+        Return File.ReadAllLines(ABSimulationFolder & name & ".abd", ShiftJis)
     End Function
 
     ''' <summary>Opens book 1 from the top window and the forecast screen, last left on the given sheet, from the main window.</summary>
@@ -35,10 +26,6 @@ Public Class SimulationTests
         Pump()
         Return Forms.frmSimulation
     End Function
-
-    Private Shared Sub Raise(target As Object, method As String, args As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
-    End Sub
 
     ''' <summary>Types text into a grid cell as the user does: the cell is entered, edited and left.</summary>
     Private Shared Sub TypeCell(f As frmSimulation, col As Integer, row As Integer, text As String)
@@ -198,13 +185,13 @@ Public Class SimulationTests
                               Assert.Equal({"""収支科目"",""収入"",""支出"",""残高"",""確定"",""内訳""",
                                             """Salary"",""300000"","""",""300000"","""",""""",
                                             """"","""","""","""","""",""""",
-                                            """Rent"","""",""350000"",""-50000"",""●"",""monthly"""}, File.ReadAllLines(csv, SJ))
+                                            """Rent"","""",""350000"",""-50000"",""●"",""monthly"""}, File.ReadAllLines(csv, ShiftJis))
                               ' Under Mono that failure ends the program through Application.Exit, which
                               ' raises the screen's FormClosing a second time after it has closed.
                               Application.Exit()
                               Pump()
                               Assert.Equal(3, Sheet("House").Length)
-                              Assert.Equal({"House"}, File.ReadAllLines(ABSiOrderFile, SJ))
+                              Assert.Equal({"House"}, File.ReadAllLines(ABSiOrderFile, ShiftJis))
                           End Using
                       End Sub)
     End Sub
@@ -326,7 +313,7 @@ Public Class SimulationTests
                               For Each name As String In {"A", "B", "C"}
                                   WriteSheet(name)
                               Next
-                              File.WriteAllLines(ABSiOrderFile, {"C", "Gone", "A"}, SJ)
+                              File.WriteAllLines(ABSiOrderFile, {"C", "Gone", "A"}, ShiftJis)
                               Dim f As frmSimulation = OpenScreen()
                               Dim root As TreeNode = f.TreeView1.Nodes(0)
                               Dim order As Func(Of String()) = Function() root.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray()
@@ -337,7 +324,7 @@ Public Class SimulationTests
                               Assert.Equal({"A", "C", "B"}, order())
                               Forms.frmMDIForm.ViewOpenSub(1)
                               Pump()
-                              Assert.Equal({"A", "C", "B"}, File.ReadAllLines(ABSiOrderFile, SJ))
+                              Assert.Equal({"A", "C", "B"}, File.ReadAllLines(ABSiOrderFile, ShiftJis))
                           End Using
                       End Sub)
     End Sub

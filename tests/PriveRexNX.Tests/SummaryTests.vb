@@ -8,7 +8,6 @@ Imports System.Text
 ''' </summary>
 Friend Module SummaryBook
     Friend ReadOnly Y As Integer = Today.Year, P As Integer = Today.Year - 1
-    Friend ReadOnly ShiftJis As Encoding = Encoding.GetEncoding("shift_jis")
 
     Friend Sub WriteLines(path As String, ParamArray lines() As String)
         File.WriteAllLines(path, lines.Select(Function(l) l.Replace("|", vbTab)), ShiftJis)
@@ -60,10 +59,6 @@ Friend Module SummaryBook
     End Sub
 
     ''' <summary>Raises a grid event the way a mouse click does, through the grid's own On... method.</summary>
-    Friend Sub Raise(grid As DataGridView, method As String, e As EventArgs)
-        GetType(DataGridView).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {e})
-    End Sub
-
     Friend Function Rows(grid As DataGridView, columns As Integer) As String()
         Return Enumerable.Range(0, grid.RowCount).Select(
             Function(r) String.Join("|", Enumerable.Range(0, columns).Select(Function(c) CStr(grid(c, r).Value)))).ToArray()

@@ -10,6 +10,8 @@ Imports System.Threading
 ''' </summary>
 Module TestSupport
 
+    Public ReadOnly ShiftJis As Text.Encoding = Text.Encoding.GetEncoding("shift_jis")
+
     ''' <summary>The program's My.Forms default instances of the calling thread.</summary>
     Friend ReadOnly Property Forms As Global.PriveRex.NX.My.MyProject.MyForms
         Get
@@ -38,6 +40,41 @@ Module TestSupport
         thread.Join()
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
+
+    ''' <summary>Lets the form's events and timers run for the given time.</summary>
+    Public Sub Pump(Optional ms As Integer = 300)
+        Dim until As Date = Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop While Now < until
+    End Sub
+
+    ''' <summary>Raises a control's event through its protected On... method, as the mouse or keyboard does.</summary>
+    Public Sub Raise(target As Object, method As String, args As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next colour or folder dialog (under Mono a CommonDialog's form) with the
+    ''' action given its dialog, then presses its OK button.
+    ''' </summary>
+    Public Function OnCommonDialog(answer As Action(Of CommonDialog)) As System.Windows.Forms.Timer
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If f.Visible AndAlso f.GetType().Name = "DialogForm" Then
+                                       t.Stop()
+                                       Dim owner = DirectCast(f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), CommonDialog)
+                                       answer(owner)
+                                       Dim ok = owner.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).First(Function(x) x.Name.ToLower() = "okbutton")
+                                       DirectCast(ok.GetValue(owner), Button).PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
 
     Public Function NewFolder() As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "PriveRexNX.Tests", Guid.NewGuid().ToString("N"))

@@ -3,13 +3,6 @@ Imports System.IO
 ''' <summary>The top window's buttons and the main window's menus, toolbar and exit.</summary>
 Public Class TopTests
 
-    Private Shared Sub Pump()
-        For i As Integer = 1 To 10
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Next
-    End Sub
-
     ''' <summary>
     ''' A click on a toolbar button: Mono's PerformClick of a ToolStripButton does not raise the
     ''' toolbar's ItemClicked, which the main window handles.
@@ -61,7 +54,7 @@ Public Class TopTests
                 Assert.Equal({False, True, False, False, False, True}, {m.mnABInput.Enabled, m.mnKamoku.Enabled, m.mnYosanInput.Enabled, m.mnSummary.Enabled, m.mnSearch.Enabled, m.mnSimulation.Enabled})
                 Assert.Equal({False, True, False, False, False, True}, {m.tsABInput.Enabled, m.tsKamoku.Enabled, m.tsYosanInput.Enabled, m.tsSummary.Enabled, m.tsSearch.Enabled, m.tsSimulation.Enabled})
 
-                File.WriteAllText(ABKamokuPath, "1001" & vbTab & "給与" & vbTab & "1" & vbTab & "0" & vbCrLf, Text.Encoding.GetEncoding("shift_jis"))
+                File.WriteAllText(ABKamokuPath, "1001" & vbTab & "給与" & vbTab & "1" & vbTab & "0" & vbCrLf, ShiftJis)
                 Dim menus() As ToolStripItem = {m.mnKamoku, m.mnYosanInput, m.mnSummary, m.mnSearch, m.mnSimulation, m.mnABInput}
                 Dim tools() As ToolStripItem = {m.tsKamoku, m.tsYosanInput, m.tsSummary, m.tsSearch, m.tsSimulation, m.tsABInput}
                 Dim screens() As Type = {GetType(frmKamokuInput), GetType(frmYosanInput), GetType(frmSummary), GetType(frmSearch), GetType(frmSimulation), GetType(frmABInput)}
