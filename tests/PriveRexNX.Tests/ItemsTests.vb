@@ -17,7 +17,7 @@ Public Class ItemsTests
 
     ''' <summary>A click on a grid row, as the mouse gives it.</summary>
     Friend Shared Sub ClickRow(grid As DataGridView, row As Integer)
-        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(0, row)})
+        Raise(grid, "OnCellClick", New DataGridViewCellEventArgs(0, row))
     End Sub
 
     Friend Shared Function Column(grid As DataGridView, col As Integer) As String()

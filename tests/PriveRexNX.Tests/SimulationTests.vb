@@ -19,11 +19,7 @@ Public Class SimulationTests
     ''' <summary>Opens book 1 from the top window and the forecast screen, last left on the given sheet, from the main window.</summary>
     Private Shared Function OpenScreen(Optional current As String = "") As frmSimulation
         SaveSetting("PriveRex.NX", "Simulation", "CurItemName", current)
-        Forms.frmTop.Show()
-        Forms.frmTop.KaikeiBtn1.PerformClick()
-        Pump()
-        Forms.frmMDIForm.ViewOpenSub(5)
-        Pump()
+        ItemsTests.OpenScreen(5)
         Return Forms.frmSimulation
     End Function
 
