@@ -68,9 +68,7 @@ Module MdAutoComplete
     End Sub
     Public Sub ABAcDataSaveSub()
 
-        ' This only rewrites a file that already exists. When there is no file, nothing is saved.
-        If File.Exists(ABInputAcDataFile) = False Then Exit Sub
-
+        ' The StreamWriter creates the file when it does not exist yet.
         Dim sWriter As New StreamWriter(ABInputAcDataFile, False, System.Text.Encoding.GetEncoding("Shift_Jis"))
 
         ABAcDataSaveEngineSub(ABTekiyoHt, "1", sWriter)

@@ -40,6 +40,13 @@ Public Class frmBackup
         ' The copy goes into a folder of the root folder's name under the destination.
         Dim backupFolder As String = destFolder & "\" & Path.GetFileName(AccountBookPath.TrimEnd("\"c, "/"c))
 
+        ' The copy may not be the root folder itself or lie inside it: the root would be deleted or copied into itself.
+        If FullFolder(backupFolder).StartsWith(FullFolder(AccountBookPath), StringComparison.OrdinalIgnoreCase) Then
+            MsgBox("ルートフォルダ、またはその中にはバックアップできません。" & vbCrLf &
+                   "別のバックアップ先のフォルダを指定して下さい。", mBoxStyle.Exclamation, "徒然AccountBook.NX")
+            Exit Sub
+        End If
+
         If MsgBox("ルートフォルダ " & AccountBookPath & " の全てのデータを" & vbCrLf &
                   backupFolder & " にバックアップします。" & vbCrLf &
                   "以前のバックアップがある場合は置き換えられます。実行しますか？",
@@ -66,6 +73,11 @@ Public Class frmBackup
                "　合計サイズ：" & FolderSize(backupFolder).ToString("#,0") & " バイト", mBoxStyle.Information, "徒然AccountBook.NX")
 
     End Sub
+
+    ' The full path with one kind of separator and one at its end, so that a folder inside another starts with its path.
+    Private Function FullFolder(folder As String) As String
+        Return Path.GetFullPath(folder.Replace("\"c, "/"c)).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+    End Function
 
     Private Sub CloseBtn_Click(sender As Object, e As EventArgs) Handles CloseBtn.Click
         Me.Close()

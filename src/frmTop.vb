@@ -148,7 +148,7 @@ Public Class frmTop
     ''' </summary>
     Private Sub VersionBtn_Click(sender As Object, e As EventArgs) Handles VersionBtn.Click
 
-        Dim pt As Point = Me.PointToScreen(New Point(VersionBtn.Bounds.X, VersionBtn.Bounds.Y))
+        Dim pt As Point = VersionBtn.Parent.PointToScreen(New Point(VersionBtn.Bounds.X, VersionBtn.Bounds.Y))
 
         ' 200 logical pixels are scaled to the screen DPI; at 144 DPI, perDpiX is 1.5, so the
         ' dialog is placed 300 pixels to the right.

@@ -39,7 +39,14 @@ Public Class BackupTests
                                            Using inner As New Dialogs()
                                                shown = f.TextBox1.Text & " " & f.Label2.Text
                                                f.backupBtn.PerformClick()
-                                               refused = Not Directory.Exists(copy)
+                                               ' The root's parent (the copy would be the root) and the root itself (the copy would lie inside it) are refused.
+                                               For Each bad In {Path.GetDirectoryName(root), root}
+                                                   Using OnCommonDialog(Sub(c) DirectCast(c, FolderBrowserDialog).SelectedPath = bad)
+                                                       f.refBtn.PerformClick()
+                                                   End Using
+                                                   f.backupBtn.PerformClick()
+                                               Next
+                                               refused = Not Directory.Exists(copy) AndAlso Tree(root).SequenceEqual(before)
                                                Using OnCommonDialog(Sub(c) DirectCast(c, FolderBrowserDialog).SelectedPath = dest)
                                                    f.refBtn.PerformClick()
                                                End Using
@@ -61,8 +68,9 @@ Public Class BackupTests
             Assert.Equal(root & "\ フォルダ数：2　ファイル数：5　合計サイズ：1,178 バイト", shown)
             Assert.True(refused)
             Assert.Equal("バックアップ先のフォルダを指定して下さい。", messages(0))
-            Assert.Equal(5, messages.Count)
-            Assert.StartsWith("バックアップが終了しました。", messages(4))
+            Assert.Equal({"ルートフォルダ、またはその中にはバックアップできません。" & vbCrLf & "別のバックアップ先のフォルダを指定して下さい。"}, messages.Skip(1).Take(2).Distinct())
+            Assert.Equal(7, messages.Count)
+            Assert.StartsWith("バックアップが終了しました。", messages(6))
             Assert.Equal(5, first.Length)
             Assert.Equal(before, first)
             Assert.Equal(Tree(root), Tree(copy))

@@ -202,13 +202,19 @@ Public Class EntryTests
     End Sub
 
     <Fact>
-    Public Sub EnteredTextsAreOfferedAgainAndTheLastYearIsSavedOnClose()
+    Public Sub EnteredTextsAreSavedOnCloseOfferedAgainAndKeptForAYear()
         RunOnUiThread(Sub()
                           NewBook()
-                          File.WriteAllText(ABInputAcDataFile, "1" & vbTab & "古い摘要" & vbTab & Today.AddYears(-2).ToString("yyyy/MM/dd") & vbCrLf &
-                                                               "2" & vbTab & "山田" & vbTab & Today.AddDays(-3).ToString("yyyy/MM/dd") & vbCrLf, ShiftJis)
                           Dim f = OpenEntry(False)
+                          Assert.False(File.Exists(ABInputAcDataFile))
                           Add(f, New Date(Y, 3, 1), "昼食代", "食費", "", "850", "鈴木", "丸和", "おにぎり")
+                          Dim t As String = Today.ToString("yyyy/MM/dd")
+                          Dim saved = Function() File.ReadAllLines(ABInputAcDataFile, ShiftJis).OrderBy(Function(l) l, StringComparer.Ordinal)
+                          f.Close()
+                          Assert.Equal({"1" & vbTab & "昼食代" & vbTab & t, "2" & vbTab & "鈴木" & vbTab & t, "3" & vbTab & "丸和" & vbTab & t, "4" & vbTab & "おにぎり" & vbTab & t}, saved())
+                          File.AppendAllText(ABInputAcDataFile, "1" & vbTab & "古い摘要" & vbTab & Today.AddYears(-2).ToString("yyyy/MM/dd") & vbCrLf &
+                                                                "2" & vbTab & "山田" & vbTab & Today.AddDays(-3).ToString("yyyy/MM/dd") & vbCrLf, ShiftJis)
+                          f = Reopen()
                           For Each box In {f.ComboBox1, f.ComboBox3, f.ComboBox4, f.ComboBox5}
                               Raise(box, "OnDropDown", EventArgs.Empty)
                           Next
@@ -217,11 +223,11 @@ Public Class EntryTests
                           Assert.Equal({"", "丸和"}, f.ComboBox4.Items.Cast(Of String))
                           Assert.Equal({"", "おにぎり"}, f.ComboBox5.Items.Cast(Of String))
                           f.Close()
-                          Dim saved = File.ReadAllLines(ABInputAcDataFile, ShiftJis)
-                          Dim t As String = Today.ToString("yyyy/MM/dd")
                           Assert.Equal({"1" & vbTab & "昼食代" & vbTab & t, "2" & vbTab & "山田" & vbTab & Today.AddDays(-3).ToString("yyyy/MM/dd"),
-                                        "2" & vbTab & "鈴木" & vbTab & t, "3" & vbTab & "丸和" & vbTab & t, "4" & vbTab & "おにぎり" & vbTab & t},
-                                       saved.OrderBy(Function(l) l, StringComparer.Ordinal))
+                                        "2" & vbTab & "鈴木" & vbTab & t, "3" & vbTab & "丸和" & vbTab & t, "4" & vbTab & "おにぎり" & vbTab & t}, saved())
+                          File.WriteAllText(ABInputAcDataFile, "1" & vbTab & "古い摘要" & vbTab & Today.AddYears(-2).ToString("yyyy/MM/dd") & vbCrLf, ShiftJis)
+                          Reopen().Close()
+                          Assert.False(File.Exists(ABInputAcDataFile))
                       End Sub)
     End Sub
 

@@ -138,7 +138,7 @@ Public Class TopTests
             Using d As New Dialogs()
                 Dim top As frmTop = Forms.frmTop
                 top.Show()
-                Dim pt As Point = top.PointToScreen(New Point(top.VersionBtn.Bounds.X, top.VersionBtn.Bounds.Y))
+                Dim pt As Point = top.VersionBtn.PointToScreen(Point.Empty)
                 Dim seen As frmAbout = Nothing
                 Dim shown As String() = Nothing
                 d.Handle(Of frmAbout)(Sub(f)
