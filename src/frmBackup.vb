@@ -41,7 +41,7 @@ Public Class frmBackup
         Dim backupFolder As String = destFolder & "\" & Path.GetFileName(AccountBookPath.TrimEnd("\"c, "/"c))
 
         ' The copy may not be the root folder itself or lie inside it: the root would be deleted or copied into itself.
-        If FullFolder(backupFolder).StartsWith(FullFolder(AccountBookPath), StringComparison.OrdinalIgnoreCase) Then
+        If ComparablePath(backupFolder).StartsWith(ComparablePath(AccountBookPath), StringComparison.OrdinalIgnoreCase) Then
             MsgBox("ルートフォルダ、またはその中にはバックアップできません。" & vbCrLf &
                    "別のバックアップ先のフォルダを指定して下さい。", mBoxStyle.Exclamation, "徒然AccountBook.NX")
             Exit Sub
@@ -74,9 +74,10 @@ Public Class frmBackup
 
     End Sub
 
-    ' The full path with one kind of separator and one at its end, so that a folder inside another starts with its path.
-    Private Function FullFolder(folder As String) As String
-        Return Path.GetFullPath(folder.Replace("\"c, "/"c)).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+    ' The folder's names joined by one separator and ending in one, so that a folder inside another starts with its path
+    ' (the destination's own separator is doubled when it is a drive's or the file system's root).
+    Private Function ComparablePath(folder As String) As String
+        Return String.Join("/", folder.Split({"\"c, "/"c}, StringSplitOptions.RemoveEmptyEntries)) & "/"
     End Function
 
     Private Sub CloseBtn_Click(sender As Object, e As EventArgs) Handles CloseBtn.Click

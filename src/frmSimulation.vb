@@ -140,12 +140,15 @@ Public Class frmSimulation
             Call DataSaveSub()
             TreeView1.SelectedNode = e.Node
             Call DataReadSub()
-            ' Undo history is reset on every sheet switch, because restores always write to the
-            ' current sheet's file.
-            UndoCtr = 0
-            UndoMaxCtr = 0
-            If Directory.Exists(ABSUndoFolder) Then Directory.Delete(ABSUndoFolder, True)
+            Call UndoResetSub()
         End If
+    End Sub
+    Private Sub UndoResetSub()
+        ' Undo history is reset on every sheet switch, because restores always write to the
+        ' current sheet's file.
+        UndoCtr = 0
+        UndoMaxCtr = 0
+        If Directory.Exists(ABSUndoFolder) Then Directory.Delete(ABSUndoFolder, True)
     End Sub
     Private Sub csTbAdd1_2_Click(sender As Object, e As EventArgs) Handles csTbAdd1.Click, csTbAdd2.Click        'ContextMenuStrip2
         AddSw = IIf(sender Is csTbAdd1, 1, 2)           'コンテキストメニュー追加なら新規１、現在のコピーなら２
@@ -233,6 +236,7 @@ Public Class frmSimulation
                 End If
         End Select
         TreeView1.SelectedNode = rn.Nodes(NewName)
+        If OldName <> CurItemName Then Call UndoResetSub() 'an added sheet, or another sheet renamed, is loaded
         Call DataReadSub()
     End Sub
     Private Sub csTbDelete_Click(sender As Object, e As EventArgs) Handles csTbDelete.Click         'ContextMenuStrip2
@@ -246,6 +250,7 @@ Public Class frmSimulation
             End If
             TreeView1.SelectedNode.Remove()
             Call DataReadSub()
+            Call UndoResetSub()
         End If
     End Sub
     Private Sub TreeView1_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles TreeView1.ItemDrag
@@ -256,6 +261,7 @@ Public Class frmSimulation
             orgNode = e.Item            ' 移動するノードとして保存
             TreeView1.SelectedNode = e.Item
             Call DataReadSub()
+            Call UndoResetSub()
             ' DoDragDrop returns only after the drop or cancel, so SourceControl is non-empty
             ' exactly while a drag started here is running.
             TreeView1.DoDragDrop(e.Item, DragDropEffects.Move)  ' ドラッグ開始
@@ -553,6 +559,7 @@ Public Class frmSimulation
     End Sub
     Private Sub ContextMenuStrip1_Closing(sender As Object, e As ToolStripDropDownClosingEventArgs) Handles ContextMenuStrip1.Closing 'メニュー以外をクリックして閉じる
         Call RowDefaultColorSet(csDgvRowIdx)
+        DataGridView1.EndEdit()             'Mono starts an edit on the right-clicked cell; it ends here, while the menu is still visible
     End Sub
     Public Sub csRowCopy_Click(sender As Object, e As EventArgs) Handles csRowCopy.Click        'コンテクストメニューからのコピー処理
         Call ClipboardCopySub()
@@ -583,7 +590,6 @@ Public Class frmSimulation
                             & DataGridView1(5, csDgvRowIdx).Value)
     End Sub
     Public Sub csRowPaste_Click(sender As Object, e As EventArgs) Handles csRowPaste.Click      'コンテクストメニューからの貼り付け処理
-        Call PreUndoDataSaveSub()                        'アンドゥー用処理前データ保存
         Call PreUndoDataSaveSub()                        'アンドゥー用処理前データ保存
         Dim s() As String = Clipboard.GetDataObject.GetData(DataFormats.Text, False).ToString.Split(vbTab)
         '貼付先がカラならクリップボードからデータをコピーする

@@ -193,7 +193,7 @@ Public Class SimulationTests
     End Sub
 
     <Fact>
-    Public Sub UndoAndRedoStepThroughChangesAndASheetSwitchResetsThem()
+    Public Sub UndoAndRedoStepThroughChangesOneByOneAndSheetSwitchesAndAddsResetThem()
         RunOnUiThread(Sub()
                           Using d As New Dialogs()
                               NewBook()
@@ -206,27 +206,47 @@ Public Class SimulationTests
                               RightClickRow(f, 0)
                               f.csRowCut.PerformClick()
                               Assert.Equal(Row("", "", "", "0", ""), Sheet("House")(0))
+                              RightClickRow(f, 0)
+                              f.csRowPaste.PerformClick()
+                              Assert.Equal(Row("Salary", "300000", "", "0", ""), Sheet("House")(0))
+                              ' Each row menu is opened on a summary cell, which Mono puts in edit mode; a click elsewhere then ends that edit.
+                              RightClickRow(f, 3)
+                              f.csUndo.PerformClick()
+                              LeaveCell(f)
+                              Assert.Equal("|||||", Cells(f, 0))
                               RightClickRow(f, 3)
                               f.csUndo.PerformClick()
                               Assert.Equal("Salary|300000||300,000||", Cells(f, 0))
                               Assert.Equal("Rent|5000|350000|-45,000|●|", Cells(f, 1))
+                              Dim undos As Integer = 0, redos As Integer = 0
                               Do
                                   RightClickRow(f, 3)
                                   If Not f.csUndo.Enabled Then Exit Do
                                   f.csUndo.PerformClick()
+                                  undos += 1
                               Loop
                               Assert.Equal("Rent||350000|-50,000||", Cells(f, 1))
                               Do While f.csRedo.Enabled
                                   f.csRedo.PerformClick()
+                                  redos += 1
                                   RightClickRow(f, 3)
                               Loop
-                              Assert.Equal("|||||", Cells(f, 0))
-                              Assert.Equal("Rent|5000|350000|-345,000|●|", Cells(f, 1))
+                              Assert.Equal({2, 4}, {undos, redos})
+                              Assert.Equal("Salary|300000||300,000||", Cells(f, 0))
+                              Assert.Equal("Rent|5000|350000|-45,000|●|", Cells(f, 1))
                               ClickNode(f, f.TreeView1.Nodes(0).Nodes("Car"), MouseButtons.Left)
                               Assert.Equal("Tax||40000|-40,000||", Cells(f, 0))
                               RightClickRow(f, 0)
                               Assert.False(f.csUndo.Enabled)
                               Assert.False(f.csRedo.Enabled)
+                              f.ContextMenuStrip1.Close()
+                              TypeCell(f, 1, 0, "100")
+                              ClickNode(f, f.TreeView1.Nodes(0), MouseButtons.Right)
+                              f.csTbAdd1.PerformClick()
+                              TypeLabel(f, f.TreeView1.Nodes(0).Nodes(2), "New")
+                              RightClickRow(f, 0)
+                              Assert.False(f.csUndo.Enabled)
+                              Assert.Equal({Row("Tax", "100", "40000", "0", "")}, Sheet("Car"))
                           End Using
                       End Sub)
     End Sub
