@@ -130,14 +130,18 @@ Public Class SummaryTests
                           Dim shown As New List(Of String())
                           Using d As New Dialogs()
                               Dim record As Action(Of frmPopup) = Sub(p)
-                                                                     Dim until As Date = Now.AddSeconds(5)
-                                                                     Do While p.Label1.Text = "検索中です" AndAlso Now < until
-                                                                         Application.DoEvents()
-                                                                     Loop
                                                                      shown.Add(Rows(p.DataGridView1, 7).Concat({p.Text, p.Label1.Text}).ToArray())
                                                                      p.CloseBtn.PerformClick()
                                                                  End Sub
-                              d.Handle(record).Handle(record)
+                              ' The popup searches in Shown. Its Load pumps messages, so it may be found before Shown; it is then read after its search.
+                              Dim answer As Action(Of frmPopup) = Sub(p)
+                                                                     If p.Label1.Text = "検索中です" Then
+                                                                         AddHandler p.Shown, Sub() record(p)
+                                                                     Else
+                                                                         record(p)
+                                                                     End If
+                                                                 End Sub
+                              d.Handle(answer).Handle(answer)
                               For Each row As Integer In {1, 4}
                                   Raise(Forms.frmSummary.DataGridView1, "OnCellMouseClick",
                                         New DataGridViewCellMouseEventArgs(1, row, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
