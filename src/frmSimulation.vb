@@ -577,7 +577,6 @@ Public Class frmSimulation
         Call ZandakaCompSub()
         Call DataSaveSub()                               'データの保存
         Call UndoDataSaveSub()                           'アンドゥー用処理後データ保存
-        DataGridView1.RefreshEdit()                      'a cell the right-click put in edit mode shows the new value
         DataGridView1.ClearSelection()
     End Sub
     Private Sub ClipboardCopySub()
@@ -602,7 +601,6 @@ Public Class frmSimulation
         Call ZandakaCompSub()
         Call DataSaveSub()                               'データの保存
         Call UndoDataSaveSub()                           'アンドゥー用処理後データ保存
-        DataGridView1.RefreshEdit()                      'a cell the right-click put in edit mode shows the new value
         DataGridView1.ClearSelection()
     End Sub
     Public Sub csRowInsert_Click(sender As Object, e As EventArgs) Handles csRowInsert.Click     'コンテクストメニューからの行挿入処理
