@@ -28,7 +28,7 @@ Module MdRootPathChange
         ' destination are not counted.
         If Int(DI1.AvailableFreeSpace / 1024) < Int(GetDirectorySize(Di2) / 1024) Then
             MsgBox("新しいルートフォルダを作成するための十分な空き容量がありません。処理を中断します",
-                   vbCritical Or vbQuestion Or vbMsgBoxSetForeground, "徒然AccountBook.NX")
+                   vbCritical Or vbMsgBoxSetForeground, "徒然AccountBook.NX")
             Return False
         End If
 
@@ -44,7 +44,7 @@ Module MdRootPathChange
         Catch ex As Exception
             System.Windows.Forms.Cursor.Current = Cursors.Default
             lbl.Text = ""
-            MsgBox("新ルートフォルダへのコピー中に異常が発生しました（" & Err.Number & "）。処理を中断します｡", vbCritical Or vbQuestion Or vbMsgBoxSetForeground, "徒然AccountBook.NX")
+            MsgBox("新ルートフォルダへのコピー中に異常が発生しました（" & Err.Number & "）。処理を中断します｡", vbCritical Or vbMsgBoxSetForeground, "徒然AccountBook.NX")
             Return False
         End Try
 

@@ -111,6 +111,22 @@ Module Module1
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' The form in which a login password is saved: "salt:hash", a random salt and the PBKDF2 hash
+    ''' of the password, both in Base64. Given a saved value, its salt is used again, so the same
+    ''' password gives that value back.
+    ''' </summary>
+    Public Function PasswordHashFunction(ByVal pw As String, Optional ByVal saved As String = "") As String
+        Dim sp() As String = saved.Split(":"c)
+        Dim kdf As Security.Cryptography.Rfc2898DeriveBytes
+        If sp.Length = 2 Then
+            kdf = New Security.Cryptography.Rfc2898DeriveBytes(pw, Convert.FromBase64String(sp(0)), 10000)
+        Else
+            kdf = New Security.Cryptography.Rfc2898DeriveBytes(pw, 16, 10000)
+        End If
+        Return Convert.ToBase64String(kdf.Salt) & ":" & Convert.ToBase64String(kdf.GetBytes(32))
+    End Function
   
     Public Sub fPathCreateSub()
         ' AccountBookPath and ABSubFolder are joined by plain concatenation, so each must end with

@@ -82,9 +82,9 @@ Module Module2
     End Function
 
     'ファイルの容量の合計を調べる関数
-    Public Function FolderSize(ByVal fo As String) As Integer
+    Public Function FolderSize(ByVal fo As String) As Long
         ' Sums the byte sizes of all files in the whole tree.
-        Dim sz As Integer = 0
+        Dim sz As Long = 0
         Dim fName As String
         For Each fName In System.IO.Directory.GetFiles(fo)
             Dim fInfo As IO.FileInfo = _

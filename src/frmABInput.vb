@@ -300,6 +300,9 @@ Friend Class frmABInput
     Private Sub TextBox1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
         If TextBox1.Text = "" Then
             Label1.Text = ""
+        ElseIf Not IsNumeric(TextBox1.Text) OrElse TextBox1.Text Like "*[!0-9,]*" Then
+            Beep()                      '貼り付けられた数字（桁区切りのカンマ可）以外の文字はキー入力と同じく受け付けない
+            TextBox1.Text = ""
         Else
             ' The doubled backslash puts a literal backslash before the number. Example: "1234567"
             ' displays as "\1,234,567".
@@ -310,6 +313,9 @@ Friend Class frmABInput
     Private Sub TextBox2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
         If TextBox2.Text = "" Then
             Label2.Text = ""
+        ElseIf Not IsNumeric(TextBox2.Text) OrElse TextBox2.Text Like "*[!0-9,]*" Then
+            Beep()                      '貼り付けられた数字（桁区切りのカンマ可）以外の文字はキー入力と同じく受け付けない
+            TextBox2.Text = ""
         Else
             Label2.Text = CDbl(TextBox2.Text).ToString("\\#,0")
         End If
@@ -459,6 +465,7 @@ Friend Class frmABInput
         ' The ".csv" suffix makes Process.Start open the file with the program associated with
         ' that extension.
         Dim FilePath As String = System.IO.Path.GetTempFileName & ".csv"
+        System.IO.File.Delete(System.IO.Path.ChangeExtension(FilePath, Nothing))    'GetTempFileName が作った空ファイル
         txtStrm = New System.IO.StreamWriter(FilePath, False, System.Text.Encoding.GetEncoding("Shift_Jis"))
 
         txtStrm.WriteLine("""日付"",""摘要"",""科目"",""収入"",""支出"",""残高"",""担当者"",""購入先"",""内訳""")

@@ -277,7 +277,9 @@ Friend Class frmConfiguration
                 End If
                 SaveSetting("PriveRex.NX", "Startup", "KisyuMMDD", ComboBox1.Text) '期首月日を書き込み
                 SaveSetting("PriveRex.NX", "Startup", "loginFlag", CStr(Check5.CheckState))        'ログインを書き込み
-                SaveSetting("PriveRex.NX", "Startup", "Password1", TextBox2.Text)        '新パスワード
+                If TextBox2.Text <> Password1 OrElse Not Password1.Contains(":") Then     '読み込んだハッシュのままなら書き換えない
+                    SaveSetting("PriveRex.NX", "Startup", "Password1", PasswordHashFunction(TextBox2.Text))        '新パスワード（ハッシュ）
+                End If
                 SaveSetting("PriveRex.NX", "Startup", "BookTitle",
                             TextBox4.Text & vbTab & TextBox5.Text & vbTab & TextBox6.Text & vbTab & TextBox7.Text & vbTab & TextBox8.Text) '会計情報名称
 

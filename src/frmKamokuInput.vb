@@ -163,7 +163,7 @@ Public Class frmKamokuInput
 
                 ' ==   DataGridViewの表示順をセット
 
-                DataGridView1.Sort(DataGridView1.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
+                DataGridView1.Sort(DataGridView1.Columns(4), System.ComponentModel.ListSortDirection.Ascending)
 
                 ' The sort moves the new row, so it is found again by its code to scroll to it and
                 ' select it.
@@ -225,7 +225,7 @@ Public Class frmKamokuInput
         DataGridView1(3, row).Value = ComboBox2.Text
         ' A blank in-use choice means the category is in use ("0"). Any other choice becomes "1".
         DataGridView1(3, row).Tag = IIf(ComboBox2.Text = "", "0", "1")
-        DataGridView1(4, row).Value = ""
+        DataGridView1(4, row).Value = DataGridView1(2, row).Tag & TextBox1.Text    '読込と同じ区分＋コードの並べ替えキー
 
     End Sub
     ' ============================================================================================================================

@@ -6,8 +6,9 @@ Public Class frmLogin
     End Sub
 
     Private Sub OKBtn_Click(sender As Object, e As EventArgs) Handles OKBtn.Click
-        ' Only the password saved by the configuration lets the start go on.
-        If TextBox1.Text = Password1 Then
+        ' Only the password saved by the configuration lets the start go on. One saved before it was
+        ' hashed (not in the "salt:hash" form) is compared as it was saved.
+        If PasswordHashFunction(TextBox1.Text, Password1) = Password1 OrElse (Not Password1.Contains(":") AndAlso TextBox1.Text = Password1) Then
             Me.DialogResult = DialogResult.OK
             Me.Close()
         Else

@@ -42,6 +42,7 @@ Friend Class frmMDIForm
 
     Private Sub frmMDIForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
+        If e.Cancel Then Exit Sub           '子ウィンドウが閉じるのを取り消した
 
         ' Bounds are saved before the child screens close with this window.
         WindowSizeSaveSub()

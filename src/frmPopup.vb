@@ -73,7 +73,7 @@ Public Class frmPopup
         Dim sYM As String = sYYYYMMDDCompFunc(Nendo)
         Dim eYM As String = eYYYYMMDDCompFunc(Nendo)
         If File.Exists(ABDataPath) Then
-            Dim fs As New FileStream(ABDataPath, FileMode.Open, FileAccess.Read)
+            Using fs As New FileStream(ABDataPath, FileMode.Open, FileAccess.Read)
             ' This loop ends only if ABReadFunction moves fs.Position forward on every call, even
             ' when it returns False.
             Do While fs.Position < fs.Length
@@ -100,6 +100,7 @@ Public Class frmPopup
                 End If
             Loop
             fs.Close()
+            End Using
         End If
 
         Label1.Text = "検索結果：" & counter & "件"

@@ -215,6 +215,7 @@ Friend Class frmSearch
         Dim outFname As String
         ' The .csv suffix makes Process.Start open the file with the program associated with csv.
         outFname = System.IO.Path.GetTempFileName() & ".csv"
+        System.IO.File.Delete(System.IO.Path.ChangeExtension(outFname, Nothing))    'GetTempFileName が作った空ファイル
 
         Dim sw As New System.IO.StreamWriter(outFname, False, System.Text.Encoding.GetEncoding("Shift_Jis"))
         sw.WriteLine("""日付"",""摘要"",""科目"",""担当者"",""収入"",""支出"",""購入先"",""内訳""")
@@ -318,7 +319,7 @@ Friend Class frmSearch
     Private Sub toolTipSub()
         ToolTip1.SetToolTip(DataGridView1, "ここに検索結果を表示します")
         ToolTip1.SetToolTip(RadioButton1, "検索対象の範囲を指定します")
-        ToolTip1.SetToolTip(RadioButton2, ToolTip1.GetToolTip(RadioButton2))
+        ToolTip1.SetToolTip(RadioButton2, ToolTip1.GetToolTip(RadioButton1))
         ToolTip1.SetToolTip(Label1, "検索範囲の先頭年度を指定します")
         ToolTip1.SetToolTip(Label20, "検索範囲を最終年度を指定します")
         ToolTip1.SetToolTip(TextBox1, "検索するテキストを指定します。スペースで区切って複数の文字列を指定できます")

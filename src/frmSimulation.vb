@@ -381,8 +381,9 @@ Public Class frmSimulation
             ItemName = ""                                           '予測シート_？の名称を初期化
             For Each aTn As TreeNode In sn.Nodes                    '第１階層目のノードの数だけ繰り返す。
                 Dim s As String = aTn.Text                          'ノードテキストを読み込む
+                Dim n As Integer                                    '_の後ろが整数でない名称は被りなし
                 If s.Length > 9 AndAlso s.Substring(0, 9) = "新しい予測シート_" Then
-                    If i = CInt(s.Substring(9)) Then
+                    If Integer.TryParse(s.Substring(9), n) AndAlso i = n Then
                         ChkSw = True
                         Exit For                                    '被りが発生したら抜ける
                     End If
@@ -878,6 +879,7 @@ Public Class frmSimulation
         ' GetTempFileName creates its own .tmp file. The export is written to a separate file with
         ' ".csv" added, so the associated program opens it.
         Dim FnName As String = Path.GetTempFileName() & ".csv"      'テンプファイルを用意してその拡張子をリネームする
+        File.Delete(Path.ChangeExtension(FnName, Nothing))          'GetTempFileName が作った空ファイル
         Dim sw As New StreamWriter(FnName, False, Encoding.GetEncoding("Shift_Jis"))
         sw.WriteLine("""収支科目"",""収入"",""支出"",""残高"",""確定"",""内訳""")
         Dim RowCount As Integer = DataGridView1.RowCount                '総行数
@@ -939,7 +941,7 @@ Public Class frmSimulation
                 AndAlso DataGridView1(2, i).Value.ToString() <> "" Then
                     xlAppl.Cells(i + 2, 3).value = CLng(Replace(DataGridView1(2, i).Value.ToString(), ",", "")).ToString("###,###,##0")       '支出
                 End If
-                xlAppl.Cells(i + 2, 4).value = DataGridView1(3, i).Value.ToString()   '残高
+                xlAppl.Cells(i + 2, 4).value = CStr(DataGridView1(3, i).Value)   '残高
                 xlAppl.Cells(i + 2, 5).value = DataGridView1(4, i).Value              '確定
                 xlAppl.Cells(i + 2, 6).value = DataGridView1(5, i).Value              '内訳
                 xlAppl.Cells(i + 2, 5).HorizontalAlignment = Constants_xlCenter

@@ -210,6 +210,7 @@ Friend Class frmSummary
             file = New System.IO.FileStream(ABDataPath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             ' ABReadFunction advances file.Position. The loop ends when the whole file has been
             ' consumed.
+            Try
             Do While file.Position < file.Length
                 Dim sTextLine As Integer = file.Position
                 If ABReadFunction(file) = True Then
@@ -232,8 +233,10 @@ Friend Class frmSummary
                     End If
                 End If
             Loop
+            Finally
             ' ファイルクローズ
             file.Close()
+            End Try
             ' - Rowをクリアする
             DataGridView1.Rows.Clear()
 
@@ -429,7 +432,7 @@ Friend Class frmSummary
 
             ' Tab-separated, Shift_JIS. Each line needs at least four fields: code, name, kind and
             ' live flag. Fewer fields raise an index error.
-            Dim sr As New System.IO.StreamReader(ABKamokuPath, System.Text.Encoding.GetEncoding("shift_jis"))
+            Using sr As New System.IO.StreamReader(ABKamokuPath, System.Text.Encoding.GetEncoding("shift_jis"))
             Do While sr.Peek() > -1
                 Dim sp() As String
                 sp = sr.ReadLine().Split(vbTab)
@@ -455,6 +458,7 @@ Friend Class frmSummary
                 tOutput(sKxY) = 0
             Loop
             sr.Close()
+            End Using
 
         End If
     End Sub
@@ -524,6 +528,7 @@ Friend Class frmSummary
         ' Csv出力用処理
         '-------------------------------------------------------------------
         Dim sWorkFileName As String = System.IO.Path.GetTempFileName()
+        System.IO.File.Delete(sWorkFileName)        'GetTempFileName が作った空ファイル
         ' The .csv extension makes Process.Start open the file with the program associated with
         ' csv.
         sWorkFileName = sWorkFileName + ".csv"

@@ -188,6 +188,9 @@ Public Class frmYosanInput
 
         If TextBox3.Text = "" Then
             Label1.Text = ""
+        ElseIf Not IsNumeric(TextBox3.Text) OrElse TextBox3.Text Like "*[!0-9,]*" Then
+            Beep()                      '貼り付けられた数字（桁区切りのカンマ可）以外の文字はキー入力と同じく受け付けない
+            TextBox3.Text = ""
         Else
             Dim x As Double = CDbl(TextBox3.Text)
             ' "\\#,0" shows zero as "\0", while the total row uses "\\#,#" and shows zero as
@@ -203,6 +206,9 @@ Public Class frmYosanInput
 
         If TextBox4.Text = "" Then
             Label2.Text = ""
+        ElseIf Not IsNumeric(TextBox4.Text) OrElse TextBox4.Text Like "*[!0-9,]*" Then
+            Beep()                      '貼り付けられた数字（桁区切りのカンマ可）以外の文字はキー入力と同じく受け付けない
+            TextBox4.Text = ""
         Else
             Dim x As Double = CDbl(TextBox4.Text)
             Label2.Text = x.ToString("\\#,0")

@@ -77,4 +77,26 @@ Public Class BackupTests
         End Sub)
     End Sub
 
+    ''' <summary>A root holding more than 2 GB shows its full size (a sparse file takes no disk space).</summary>
+    <Fact>
+    Public Sub SizeOfARootOverTwoGigabytesIsShown()
+        RunOnUiThread(Sub()
+            Dim big As String = NewBook() & "big.bin"
+            Using fs As New FileStream(big, FileMode.Create)
+                fs.SetLength(3L << 30)
+            End Using
+            Dim shown As String = Nothing
+            Using d As New Dialogs()
+                d.Handle(Of frmBackup)(Sub(f)
+                                           shown = f.Label2.Text
+                                           f.CloseBtn.PerformClick()
+                                       End Sub)
+                Forms.frmTop.Show()
+                Forms.frmTop.BackupBtn.PerformClick()
+            End Using
+            File.Delete(big)
+            Assert.Equal("フォルダ数：0　ファイル数：1　合計サイズ：3,221,225,472 バイト", shown)
+        End Sub)
+    End Sub
+
 End Class

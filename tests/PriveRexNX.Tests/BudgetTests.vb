@@ -39,6 +39,8 @@ Public Class BudgetTests
                               ItemsTests.ClickRow(f.DataGridView1, 0)
                               Assert.True(f.TextBox3.Enabled)
                               Assert.False(f.TextBox4.Enabled)
+                              f.TextBox3.Paste("3OO")
+                              Assert.Equal("", f.TextBox3.Text & f.Label1.Text)
                               f.TextBox3.Text = "300000"
                               f.enterBtn.PerformClick()
                               Enter(f, 1, "50000")

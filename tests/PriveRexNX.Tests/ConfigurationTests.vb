@@ -205,7 +205,17 @@ Public Class ConfigurationTests
                           Password1 = ""
                           registryGetSub()
                           Assert.True(loginFlag)
-                          Assert.Equal("pass", Password1)
+                          ' Only a salted hash of the password is saved; it is kept when the boxes still hold it.
+                          Assert.DoesNotContain("pass", Password1)
+                          Assert.Equal(Password1, PasswordHashFunction("pass", Password1))
+                          Dim saved As String = Password1
+                          Using d As New Dialogs()
+                              WithConfiguration(d, Sub(f)
+                                                       f.TextBox4.Text = "家計"
+                                                       f.kosinBtn.PerformClick()
+                                                   End Sub)
+                          End Using
+                          Assert.Equal(saved, Setting("Password1"))
                       End Sub)
     End Sub
 

@@ -77,6 +77,9 @@ Public Class EntryTests
                               key = New KeyPressEventArgs("5"c)
                               Raise(f.TextBox2, "OnKeyPress", key)
                               Assert.False(key.Handled)
+                              ' A paste passes the key filter; text that is no amount is refused all the same.
+                              f.TextBox2.Paste("85O")
+                              Assert.Equal("", f.TextBox2.Text & f.Label2.Text)
 
                               Add(f, New Date(Y, 3, 1), "昼食代", "食費", "", "1,850", "山田", "丸和", "おにぎり")
                               Assert.Equal({Y & "/03/01|昼食代|食費||1,850|-1,850|山田|丸和|おにぎり"}, Rows(f))

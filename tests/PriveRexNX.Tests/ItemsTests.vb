@@ -51,8 +51,9 @@ Public Class ItemsTests
                               Add(f, "0101", "給料", "収入")
                               Add(f, "0202", "住居費", "支出", "利用しない")
                               Add(f, "0001", "雑費", "支出")
-                              Assert.Equal({"0001", "0101", "0201", "0202"}, Column(f.DataGridView1, 0))
-                              Assert.Equal(0, f.DataGridView1.SelectedRows(0).Index)
+                              ' Income first, then by code, as a load lists them; the added item is selected.
+                              Assert.Equal({"0101", "0001", "0201", "0202"}, Column(f.DataGridView1, 0))
+                              Assert.Equal(1, f.DataGridView1.SelectedRows(0).Index)
                               Assert.Equal(1, f.DataGridView1.SelectedRows.Count)
 
                               ClickRow(f.DataGridView1, 2)
@@ -64,13 +65,13 @@ Public Class ItemsTests
                               ClickRow(f.DataGridView1, 3)
                               d.Answer("Yes")
                               f.deleteBtn.PerformClick()
-                              Assert.Equal({"0001", "0101", "0201"}, Column(f.DataGridView1, 0))
+                              Assert.Equal({"0101", "0001", "0201"}, Column(f.DataGridView1, 0))
                               Assert.Equal("科目の件数：3件", Forms.frmMDIForm.ssLabel1.Text)
                               Assert.False(File.Exists(ABKamokuPath))
 
                               Forms.frmMDIForm.ViewOpenSub(2)
-                              Dim expected = "0001" & vbTab & "雑費" & vbTab & "2" & vbTab & "0" & Environment.NewLine &
-                                             "0101" & vbTab & "給料" & vbTab & "1" & vbTab & "0" & Environment.NewLine &
+                              Dim expected = "0101" & vbTab & "給料" & vbTab & "1" & vbTab & "0" & Environment.NewLine &
+                                             "0001" & vbTab & "雑費" & vbTab & "2" & vbTab & "0" & Environment.NewLine &
                                              "0201" & vbTab & "食料費" & vbTab & "2" & vbTab & "0" & Environment.NewLine
                               Assert.Equal(ShiftJis.GetBytes(expected), File.ReadAllBytes(ABKamokuPath))
 

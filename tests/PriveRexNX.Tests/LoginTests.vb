@@ -6,6 +6,7 @@ Public Class LoginTests
         RunOnUiThread(Sub()
             NewBook()
             SaveSetting("PriveRex.NX", "Startup", "loginFlag", "True")
+            ' Saved as plain text before passwords were hashed, it still lets the start go on.
             SaveSetting("PriveRex.NX", "Startup", "Password1", "himitsu")
             Using d As New Dialogs()
                 Dim hidden As Boolean = False
@@ -26,7 +27,7 @@ Public Class LoginTests
     Public Sub WrongAndEmptyPasswordsAreRefused()
         RunOnUiThread(Sub()
             NewBook()
-            Password1 = "himitsu"
+            Password1 = PasswordHashFunction("himitsu")
             Using d As New Dialogs()
                 Dim stillOpen As New List(Of Boolean)
                 Dim messages As New List(Of String)

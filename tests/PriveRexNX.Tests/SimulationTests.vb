@@ -258,6 +258,8 @@ Public Class SimulationTests
                               NewBook()
                               WriteSheet("House", Row("Salary", "300000", "", "0", ""), Row("Rent", "", "1350000", "1", "monthly"))
                               Dim f As frmSimulation = OpenScreen("House")
+                              RightClickRow(f, 1)
+                              f.csRowInsert.PerformClick()
                               Dim xls As String = Path.GetTempPath() & "徒然AccountBook.NX.xls"
                               File.Delete(xls)
                               d.Answer("No")
@@ -267,7 +269,7 @@ Public Class SimulationTests
                               f.ExcelBtn.PerformClick()
                               Assert.Equal("終了しました", d.Messages.Last())
                               Assert.Equal({Row("摘要", "収入", "支出", "残高", "確定", "内訳"),
-                                            Row("Salary", "300,000", "", "300,000", "", ""),
+                                            Row("Salary", "300,000", "", "300,000", "", ""), Row("", "", "", "", "", ""),
                                             Row("Rent", "", "1,350,000", "-1,050,000", "●", "monthly")}, File.ReadAllLines(xls))
                           End Using
                       End Sub)
@@ -317,6 +319,14 @@ Public Class SimulationTests
                               Assert.False(File.Exists(ABSimulationFolder & "Trip.abd"))
                               Assert.Equal({"House", "Plan"}, root.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                               Assert.Equal("Tripを削除してもいいですか？", d.Messages.Last())
+                              ' A sheet named with the prefix but no number is no clash for the next name.
+                              ClickNode(f, root, MouseButtons.Right)
+                              f.csTbAdd1.PerformClick()
+                              TypeLabel(f, root.Nodes(2), "新しい予測シート_x")
+                              ClickNode(f, root, MouseButtons.Right)
+                              f.csTbAdd1.PerformClick()
+                              TypeLabel(f, root.Nodes(3), root.Nodes(3).Text)
+                              Assert.Equal("新しい予測シート_1", root.Nodes(3).Text)
                           End Using
                       End Sub)
     End Sub
