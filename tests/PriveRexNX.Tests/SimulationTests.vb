@@ -247,6 +247,22 @@ Public Class SimulationTests
                               RightClickRow(f, 0)
                               Assert.False(f.csUndo.Enabled)
                               Assert.Equal({Row("Tax", "100", "40000", "0", "")}, Sheet("Car"))
+                              ' Deleting a sheet and dragging one load another sheet, which resets the history too.
+                              Dim root As TreeNode = f.TreeView1.Nodes(0)
+                              f.ContextMenuStrip1.Close()
+                              ClickNode(f, root.Nodes("Car"), MouseButtons.Left)
+                              TypeCell(f, 1, 0, "200")
+                              d.Answer("Yes")
+                              ClickNode(f, root.Nodes("New"), MouseButtons.Right)
+                              f.csTbDelete.PerformClick()
+                              RightClickRow(f, 0)
+                              Assert.False(f.csUndo.Enabled)
+                              f.ContextMenuStrip1.Close()
+                              ClickNode(f, root.Nodes("Car"), MouseButtons.Left)
+                              TypeCell(f, 1, 0, "300")
+                              DragNode(f, root.Nodes("House"), root.Nodes("Car"))
+                              RightClickRow(f, 0)
+                              Assert.False(f.csUndo.Enabled)
                           End Using
                       End Sub)
     End Sub
