@@ -302,7 +302,7 @@ Public Class frmSimulation
     Private Sub TreeView1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeView1.DragDrop
         If SourceControl Is sender Then
             Dim tv As TreeView = CType(sender, TreeView)
-            Dim pt As Point = CType(sender, TreeView).PointToClient(New Point(e.X, e.Y))
+            Dim pt As Point = tv.PointToClient(New Point(e.X, e.Y))
             Dim sNd As TreeNode = tv.GetNodeAt(pt)
             sNd.ForeColor = Color.Black
             ' A new node is inserted after the target before the original is removed, so sNd.Index
