@@ -281,7 +281,7 @@ Friend Class frmSummary
                     DataGridView1(5, w).Value = sWork.ToString("#,0")
                 End If
                 ' - 予算
-                DataGridView1(6, w).Value = CLng(tYosan(w)).ToString("#,0")
+                DataGridView1(6, w).Value = tYosan(w).ToString("#,0")
                 ' - 予算残高
                 If tInOut(w) = "1" Then
                     ' Income account: actual minus budget, so a negative value means below target.
