@@ -337,7 +337,7 @@ Friend Class frmABInput
         Dim sColumn As DataGridViewColumn = IIf(DataGridView1.SortedColumn IsNot Nothing, DataGridView1.SortedColumn, DataGridView1.Columns(0))
         ' The user's current sort is kept so the grid can be re-sorted the same way after the
         ' write. With no sorted column, it falls back to date ascending.
-        Dim SortOrder As SortOrder = CInt(IIf(DataGridView1.SortedColumn IsNot Nothing, DataGridView1.SortOrder, SortOrder.Ascending))
+        Dim SortOrder As SortOrder = IIf(DataGridView1.SortedColumn IsNot Nothing, DataGridView1.SortOrder, SortOrder.Ascending)
         Dim fpos As Integer
 
         Dim yyyymmddSt1 As String = sYYYYMMDDCompFunc(ComboBox6.Text)
