@@ -256,7 +256,7 @@ Public Class frmKamokuInput
     Private Sub deleteBtn_Click(sender As Object, e As EventArgs) Handles deleteBtn.Click
 
         ' 6 is the Yes result.
-        If MsgBox("削除してもいいですか？", MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "徒然AccountBook.NX") = 6 Then
+        If MsgBox("削除してもいいですか？", MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "徒然AccountBook.NX") = MsgBoxResult.Yes Then
 
             ' --表示とデータの繰り上げ
             Dim SortDisplayNext As Integer
