@@ -317,8 +317,7 @@ Public Class frmKamokuInput
             Dim sr_ABKamoku As New System.IO.StreamReader(ABKamokuPath, System.Text.Encoding.GetEncoding("shift_jis"))
 
             While sr_ABKamoku.Peek() > -1
-                Dim sw As String = sr_ABKamoku.ReadLine()
-                Dim sc As String() = sw.Split(New Char() {ControlChars.Tab})
+                Dim sc As String() = sr_ABKamoku.ReadLine().Split(New Char() {ControlChars.Tab})
 
                 SosuABKamoku += 1
 
