@@ -157,7 +157,7 @@ Partial Class MyApplication
                 ControlChars.CrLf +
                 "現在のフォルダ名で新しくルートフォルダを作成する場合は「はい」、" + ControlChars.CrLf +
                 "他のフォルダをルートフォルダとして割り当てる場合は「いいえ」、" + ControlChars.CrLf +
-                "起動を中止する場合は「キャンセル」をクリックして下さい。", vbOKCancel + vbAbortRetryIgnore + vbQuestion + vbMsgBoxSetForeground, "徒然AccountBook.NX")
+                "起動を中止する場合は「キャンセル」をクリックして下さい。", vbYesNoCancel + vbQuestion + vbMsgBoxSetForeground, "徒然AccountBook.NX")
 
                 ' Yes has no case here on purpose: the current path is kept, and the folder is
                 ' created further down in MyApplication_Startup.
