@@ -5,7 +5,7 @@ Public Class frmKamokuInput
 
     Dim LoadSw As Boolean
 
-    Private Sub frmABInput_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmKamokuInput_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         LoadSw = False
 
@@ -57,7 +57,7 @@ Public Class frmKamokuInput
 
     End Sub
 
-    Private Sub frmABInput_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub frmKamokuInput_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
 
         GroupBox1.Visible = True
         DataGridView1.Visible = True
@@ -68,7 +68,7 @@ Public Class frmKamokuInput
 
     End Sub
 
-    Private Sub frmABInput_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmKamokuInput_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' Changes are kept only in the grid until the form closes, and this is the only point
         ' where they are written to the file.
@@ -255,7 +255,6 @@ Public Class frmKamokuInput
     ' ============================================================================================================================
     Private Sub deleteBtn_Click(sender As Object, e As EventArgs) Handles deleteBtn.Click
 
-        ' 6 is the Yes result.
         If MsgBox("削除してもいいですか？", MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "徒然AccountBook.NX") = MsgBoxResult.Yes Then
 
             ' --表示とデータの繰り上げ
