@@ -41,7 +41,7 @@ Friend Class frmSummary
     ''' LoadSw stays False until Shown ends. Setting ComboBox2.Text here and in NendoComboInitSub
     ''' then cannot trigger a summary before the form is shown.
     ''' </summary>
-    Private Sub frmAiteSummary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSummary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' 初期表示フラグ
         LoadSw = False
@@ -96,7 +96,7 @@ Friend Class frmSummary
     ''' The summary runs here rather than in Load, so the form is already on screen while the files
     ''' are read.
     ''' </summary>
-    Private Sub frmAiteSummary_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmSummary_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         ' This lets the form paint before the summary starts.
         Application.DoEvents()
         Label3.Text = "集計範囲：" & sYYYYMMDDCompFunc(ComboBox2.Text) & "～" & eYYYYMMDDCompFunc(ComboBox2.Text)
