@@ -161,14 +161,14 @@ Friend Class frmConfiguration
     End Sub
 
     '新パスワードの変更 - テキストボックス　TextBox2
-    Private Sub Text6_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
+    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
         If LoadSw = True Then
             kosinBtn.Enabled = True   '更新等ボタン有効
         End If
     End Sub
 
     'パスワードの再入力 - テキストボックス　TextBox3
-    Private Sub Text8_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.TextChanged
+    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.TextChanged
         If LoadSw = True Then
             kosinBtn.Enabled = True   '更新等ボタン有効
         End If
